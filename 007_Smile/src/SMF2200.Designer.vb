@@ -1,0 +1,262 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class SMF2200
+    Inherits System.Windows.Forms.Form
+
+    'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Windows フォーム デザイナーで必要です。
+    Private components As System.ComponentModel.IContainer
+
+    'メモ: 以下のプロシージャは Windows フォーム デザイナーで必要です。
+    'Windows フォーム デザイナーを使用して変更できます。  
+    'コード エディターを使って変更しないでください。
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(SMF2200))
+        Me.dgvMain = New System.Windows.Forms.DataGridView()
+        Me.lblRecCnt = New System.Windows.Forms.Label()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.txtItemName = New System.Windows.Forms.TextBox()
+        Me.Label7 = New System.Windows.Forms.Label()
+        Me.txtItemCD = New System.Windows.Forms.TextBox()
+        Me.Label11 = New System.Windows.Forms.Label()
+        Me.Label12 = New System.Windows.Forms.Label()
+        Me.btnMakeCsv = New System.Windows.Forms.Button()
+        Me.btnQuit = New System.Windows.Forms.Button()
+        Me.btnFillter = New System.Windows.Forms.Button()
+        Me.cmbLocation = New System.Windows.Forms.ComboBox()
+        Me.cmbMonth = New System.Windows.Forms.ComboBox()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.chkIsLoca = New System.Windows.Forms.CheckBox()
+        CType(Me.dgvMain, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'dgvMain
+        '
+        Me.dgvMain.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.dgvMain.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.dgvMain.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.dgvMain.Location = New System.Drawing.Point(12, 110)
+        Me.dgvMain.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
+        Me.dgvMain.Name = "dgvMain"
+        Me.dgvMain.RowTemplate.Height = 21
+        Me.dgvMain.Size = New System.Drawing.Size(859, 302)
+        Me.dgvMain.TabIndex = 12
+        '
+        'lblRecCnt
+        '
+        Me.lblRecCnt.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.lblRecCnt.Location = New System.Drawing.Point(576, 73)
+        Me.lblRecCnt.Name = "lblRecCnt"
+        Me.lblRecCnt.Size = New System.Drawing.Size(218, 30)
+        Me.lblRecCnt.TabIndex = 9
+        Me.lblRecCnt.Text = "抽出件数：XX,XXX件"
+        Me.lblRecCnt.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'Label2
+        '
+        Me.Label2.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.Label2.BackColor = System.Drawing.Color.White
+        Me.Label2.Font = New System.Drawing.Font("メイリオ", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.Label2.ForeColor = System.Drawing.Color.Navy
+        Me.Label2.Location = New System.Drawing.Point(0, 0)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Padding = New System.Windows.Forms.Padding(8, 0, 8, 0)
+        Me.Label2.Size = New System.Drawing.Size(883, 32)
+        Me.Label2.TabIndex = 0
+        Me.Label2.Text = "月別確定在庫履歴"
+        Me.Label2.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'txtItemName
+        '
+        Me.txtItemName.Location = New System.Drawing.Point(315, 43)
+        Me.txtItemName.MaxLength = 50
+        Me.txtItemName.Name = "txtItemName"
+        Me.txtItemName.Size = New System.Drawing.Size(238, 27)
+        Me.txtItemName.TabIndex = 4
+        '
+        'Label7
+        '
+        Me.Label7.BackColor = System.Drawing.Color.LightCyan
+        Me.Label7.Location = New System.Drawing.Point(218, 43)
+        Me.Label7.Name = "Label7"
+        Me.Label7.Size = New System.Drawing.Size(91, 27)
+        Me.Label7.TabIndex = 3
+        Me.Label7.Text = "アイテム名"
+        Me.Label7.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'txtItemCD
+        '
+        Me.txtItemCD.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
+        Me.txtItemCD.Location = New System.Drawing.Point(110, 43)
+        Me.txtItemCD.MaxLength = 20
+        Me.txtItemCD.Name = "txtItemCD"
+        Me.txtItemCD.Size = New System.Drawing.Size(101, 27)
+        Me.txtItemCD.TabIndex = 2
+        '
+        'Label11
+        '
+        Me.Label11.BackColor = System.Drawing.Color.LightCyan
+        Me.Label11.Location = New System.Drawing.Point(12, 43)
+        Me.Label11.Name = "Label11"
+        Me.Label11.Size = New System.Drawing.Size(92, 27)
+        Me.Label11.TabIndex = 1
+        Me.Label11.Text = "アイテムNO"
+        Me.Label11.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'Label12
+        '
+        Me.Label12.BackColor = System.Drawing.Color.LightCyan
+        Me.Label12.Location = New System.Drawing.Point(12, 76)
+        Me.Label12.Name = "Label12"
+        Me.Label12.Size = New System.Drawing.Size(92, 27)
+        Me.Label12.TabIndex = 5
+        Me.Label12.Text = "ロケ"
+        Me.Label12.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'btnMakeCsv
+        '
+        Me.btnMakeCsv.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.btnMakeCsv.Image = CType(resources.GetObject("btnMakeCsv.Image"), System.Drawing.Image)
+        Me.btnMakeCsv.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.btnMakeCsv.Location = New System.Drawing.Point(12, 419)
+        Me.btnMakeCsv.Name = "btnMakeCsv"
+        Me.btnMakeCsv.Padding = New System.Windows.Forms.Padding(6, 0, 6, 0)
+        Me.btnMakeCsv.Size = New System.Drawing.Size(100, 30)
+        Me.btnMakeCsv.TabIndex = 13
+        Me.btnMakeCsv.Text = "CSV出力"
+        Me.btnMakeCsv.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.btnMakeCsv.UseVisualStyleBackColor = True
+        '
+        'btnQuit
+        '
+        Me.btnQuit.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnQuit.Image = CType(resources.GetObject("btnQuit.Image"), System.Drawing.Image)
+        Me.btnQuit.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.btnQuit.Location = New System.Drawing.Point(795, 419)
+        Me.btnQuit.Name = "btnQuit"
+        Me.btnQuit.Padding = New System.Windows.Forms.Padding(6, 0, 6, 0)
+        Me.btnQuit.Size = New System.Drawing.Size(77, 30)
+        Me.btnQuit.TabIndex = 14
+        Me.btnQuit.Text = "戻る"
+        Me.btnQuit.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.btnQuit.UseVisualStyleBackColor = True
+        '
+        'btnFillter
+        '
+        Me.btnFillter.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnFillter.Font = New System.Drawing.Font("メイリオ", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.btnFillter.Image = CType(resources.GetObject("btnFillter.Image"), System.Drawing.Image)
+        Me.btnFillter.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.btnFillter.Location = New System.Drawing.Point(800, 73)
+        Me.btnFillter.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
+        Me.btnFillter.Name = "btnFillter"
+        Me.btnFillter.Padding = New System.Windows.Forms.Padding(6, 0, 6, 0)
+        Me.btnFillter.Size = New System.Drawing.Size(71, 30)
+        Me.btnFillter.TabIndex = 11
+        Me.btnFillter.Text = "抽出"
+        Me.btnFillter.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.btnFillter.UseVisualStyleBackColor = True
+        '
+        'cmbLocation
+        '
+        Me.cmbLocation.FormattingEnabled = True
+        Me.cmbLocation.Location = New System.Drawing.Point(110, 76)
+        Me.cmbLocation.MaxLength = 20
+        Me.cmbLocation.Name = "cmbLocation"
+        Me.cmbLocation.Size = New System.Drawing.Size(101, 28)
+        Me.cmbLocation.TabIndex = 6
+        '
+        'cmbMonth
+        '
+        Me.cmbMonth.FormattingEnabled = True
+        Me.cmbMonth.Location = New System.Drawing.Point(315, 76)
+        Me.cmbMonth.MaxLength = 10
+        Me.cmbMonth.Name = "cmbMonth"
+        Me.cmbMonth.Size = New System.Drawing.Size(101, 28)
+        Me.cmbMonth.TabIndex = 8
+        '
+        'Label1
+        '
+        Me.Label1.BackColor = System.Drawing.Color.LightCyan
+        Me.Label1.Location = New System.Drawing.Point(217, 76)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(92, 27)
+        Me.Label1.TabIndex = 7
+        Me.Label1.Text = "月度"
+        Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'chkIsLoca
+        '
+        Me.chkIsLoca.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.chkIsLoca.Location = New System.Drawing.Point(721, 44)
+        Me.chkIsLoca.Name = "chkIsLoca"
+        Me.chkIsLoca.Size = New System.Drawing.Size(150, 27)
+        Me.chkIsLoca.TabIndex = 10
+        Me.chkIsLoca.Text = "ロケ単位で集計する"
+        Me.chkIsLoca.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.chkIsLoca.UseVisualStyleBackColor = True
+        '
+        'SMF2200
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 20.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackColor = System.Drawing.SystemColors.Control
+        Me.ClientSize = New System.Drawing.Size(884, 461)
+        Me.Controls.Add(Me.chkIsLoca)
+        Me.Controls.Add(Me.cmbMonth)
+        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.cmbLocation)
+        Me.Controls.Add(Me.Label12)
+        Me.Controls.Add(Me.txtItemCD)
+        Me.Controls.Add(Me.Label11)
+        Me.Controls.Add(Me.btnMakeCsv)
+        Me.Controls.Add(Me.btnQuit)
+        Me.Controls.Add(Me.txtItemName)
+        Me.Controls.Add(Me.Label7)
+        Me.Controls.Add(Me.Label2)
+        Me.Controls.Add(Me.btnFillter)
+        Me.Controls.Add(Me.lblRecCnt)
+        Me.Controls.Add(Me.dgvMain)
+        Me.Font = New System.Drawing.Font("メイリオ", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.KeyPreview = True
+        Me.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
+        Me.MinimumSize = New System.Drawing.Size(900, 500)
+        Me.Name = "SMF2200"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "SMF2200"
+        CType(Me.dgvMain, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents dgvMain As System.Windows.Forms.DataGridView
+    Friend WithEvents lblRecCnt As Label
+    Friend WithEvents btnFillter As Button
+    Friend WithEvents Label2 As Label
+    Friend WithEvents txtItemName As TextBox
+    Friend WithEvents Label7 As Label
+    Friend WithEvents btnMakeCsv As Button
+    Friend WithEvents btnQuit As Button
+    Friend WithEvents txtItemCD As TextBox
+    Friend WithEvents Label11 As Label
+    Friend WithEvents Label12 As Label
+    Friend WithEvents cmbLocation As ComboBox
+    Friend WithEvents cmbMonth As ComboBox
+    Friend WithEvents Label1 As Label
+    Friend WithEvents chkIsLoca As CheckBox
+End Class
