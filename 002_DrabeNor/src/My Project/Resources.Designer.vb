@@ -1,0 +1,29 @@
+Option Strict On
+Option Explicit On
+
+Namespace My.Resources
+
+    ''' <summary>
+    ''' Strongly typed access to the project's resources (My Project\Resources.resx).
+    ''' </summary>
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute()> _
+    Friend Module Resources
+
+        Private resourceMan As Global.System.Resources.ResourceManager
+
+        Friend ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
+            Get
+                If Object.ReferenceEquals(resourceMan, Nothing) Then
+                    resourceMan = New Global.System.Resources.ResourceManager("DrabeNor.Resources", GetType(Resources).Assembly)
+                End If
+                Return resourceMan
+            End Get
+        End Property
+
+        Friend ReadOnly Property dropbtn() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("dropbtn"), System.Drawing.Bitmap)
+            End Get
+        End Property
+    End Module
+End Namespace
