@@ -8,7 +8,7 @@ export MONO_IOMAP=all
 log=$(mktemp)
 xvfb-run -a mono out/tests/xunit.console.exe $(ls out/tests/*.Tests.dll) -parallel none -noappdomain 2>&1 | tee "$log"
 rc=${PIPESTATUS[0]}
-read total failed skipped errors < <(grep -oE 'Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+, Skipped: [0-9]+' "$log" |
+read total failed skipped errors < <(grep -oE 'Total: +[0-9]+, Errors: +[0-9]+, Failed: +[0-9]+, Skipped: +[0-9]+' "$log" |
   awk -F'[:,] *' '{t+=$2; e+=$4; f+=$6; s+=$8} END {print t+0, f+0, s+0, e+0}')
 rm -f "$log"
 echo "$((total - failed - skipped)) passed, $((failed + errors)) failed"

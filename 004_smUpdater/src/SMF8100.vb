@@ -199,7 +199,7 @@ Public Class SMF8100
         Catch ex As Exception
             Dim sMsg As String
             sMsg = "月次更新処理でエラーが発生しました。処理を中止します。" & vbNewLine & ex.Message
-            If Not gbAutoStart Then
+            If gbAutoStart Then
                 writeLog(LogDiv.Batch, sMsg, Me.Text, Nothing)
             Else
                 MessageShow(LogDiv.MsgError, sMsg, Me.Text, MessageBoxButtons.OK, Nothing, "")
@@ -305,7 +305,7 @@ Public Class SMF8100
         Dim sTrgEndDat As String
         Dim nTrgBizMonth As Integer
 
-        sTrgEndDat = GetCloseDate(CInt(dDate.ToString("yyyyMM")))
+        sTrgEndDat = GetCloseDate(GetBizMonth(sTergetDate))
         dDate = CDate(sTrgEndDat).AddDays(1)
         sTrgEndDat = dDate.ToString("yyyy/MM/dd")
         nTrgBizMonth = GetBizMonth(sTergetDate)

@@ -11,6 +11,9 @@ Public Class DialogAnswerer
 
     Public ReadOnly Texts As New List(Of String)
     Public Answer As DialogResult
+    ''' <summary>With CloseForms, every other modal form that opens is closed and its Name recorded.</summary>
+    Public CloseForms As Boolean
+    Public ReadOnly Opened As New List(Of String)
     Public ReadOnly Answers As New Queue(Of DialogResult)
     Public SaveFileName As String
     Private WithEvents tmr As New Timer With {.Interval = 50}
@@ -29,7 +32,11 @@ Public Class DialogAnswerer
                 CType(field("fileNameComboBox"), ComboBox).Text = SaveFileName
                 CType(field("openSaveButton"), Button).PerformClick()
             End If
-            If f.GetType.Name <> "MessageBoxForm" OrElse Not f.Visible Then Continue For
+            If Not f.Visible Then Continue For
+            If f.GetType.Name <> "MessageBoxForm" Then
+                If CloseForms AndAlso f.Modal Then Opened.Add(f.Name) : f.Close()
+                Continue For
+            End If
             Texts.Add(CStr(f.GetType.GetField("msgbox_text", flags).GetValue(f)))
             Select Case CType(f.GetType.GetField("msgbox_buttons", flags).GetValue(f), MessageBoxButtons)
                 Case MessageBoxButtons.OK : f.DialogResult = DialogResult.OK

@@ -1,0 +1,98 @@
+''' <summary>
+''' The monthly close of SMF8100 on t_io rows of this run's items (tag & "01".."03"), with the preferences closing
+''' day 20, span 2 months, keep 6 months: months 5 and 4 before today are due and kept, a year ago is deleted.
+''' </summary>
+Public Class UpdaterTests
+    Implements IDisposable
+
+    Private ReadOnly tag As String = "TU" & Now.ToString("HHmmssfff")
+    Private ReadOnly m5 As Date = New Date(Today.Year, Today.Month, 1).AddMonths(-5)
+    Private ReadOnly startId As Long = CLng(Sql("SELECT ISNULL(MAX(row_id), 0) FROM l_log"))
+
+    Private Shared Function Sql(text As String, ParamArray values() As Object) As Object
+        Using db As New clsSqlDbIf(sqlPreference, True), cmd = db.CreatSqlCommand(text)
+            For i = 0 To values.Length - 1 : cmd.Parameters.AddWithValue("@p" & i, values(i)) : Next
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    Private Shared Function Query(text As String, ParamArray values() As Object) As DataTable
+        Query = New DataTable
+        Using db As New clsSqlDbIf(sqlPreference, True), cmd = db.CreatSqlCommand(text)
+            For i = 0 To values.Length - 1 : cmd.Parameters.AddWithValue("@p" & i, values(i)) : Next
+            Query.Load(cmd.ExecuteReader())
+        End Using
+    End Function
+
+    Public Sub New()
+        setPreferenceInt("UPDATE_CLOSING_DATE", 20)
+        setPreferenceInt("UPDATE_SPAN_MONTH", 2)
+        setPreferenceInt("UPDATE_KEEP_LOG_MONTH", 6)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Sql("DELETE FROM t_io WHERE item_cd LIKE @p0", tag & "%")
+        Sql("DELETE FROM t_io_monthly WHERE item_cd LIKE @p0", tag & "%")
+        Sql("DELETE FROM l_log WHERE row_id > @p0 AND prog_id = 'SMF8100'", startId)
+    End Sub
+
+    Private Sub AddIo(item As String, loc As String, ioDate As Date, div As Integer, qty As Decimal, Optional closed As Integer = 0)
+        Sql("INSERT INTO t_io (item_cd, location, io_qty, io_div, is_monthly, io_date) VALUES (@p0, @p1, @p2, @p3, @p4, @p5)",
+            tag & item, loc, qty, div, closed, ioDate)
+    End Sub
+
+    ''' <summary>Starts SMF8100, presses 月次更新実行 (answering Yes) and waits for the end.</summary>
+    Private Shared Sub RunClose()
+        Using ans As New DialogAnswerer, frm As New SMF8100
+            frm.Show()
+            frm.btnExecute.PerformClick()
+            Dim limit = Now.AddSeconds(60)
+            Do Until frm.lblProgress.Text = "月次更新が完了しました。" OrElse Now > limit
+                Application.DoEvents()
+                Threading.Thread.Sleep(20)
+            Loop
+            Assert.Equal("月次更新処理を行いますか？", ans.AllText)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Close_TotalsEachMonthItemAndLocation()
+        Dim a10 = m5.AddDays(9), a25 = m5.AddDays(24), b10 = m5.AddMonths(1).AddDays(9)
+        Dim a = CInt(m5.ToString("yyyyMM")), b = CInt(m5.AddMonths(1).ToString("yyyyMM"))
+        For Each r In {(1, 10D), (2, 3D), (3, 5D), (4, 2D), (9, -1D)}
+            AddIo("01", "TUL1", a10, r.Item1, r.Item2)
+        Next
+        AddIo("02", "TUL2", a10, 1, 7)
+        AddIo("01", "TUL1", a25, 3, 4)   ' after the 20th: month b
+        AddIo("01", "TUL1", b10, 4, 6)
+        AddIo("01", "TUL1", b10, 9, 1)
+        AddIo("02", "TUL2", b10, 2, 3)
+        Sql("INSERT INTO t_io_monthly (monthly, item_cd, location, bgn_qty, in_qty, out_qty, adj_qty, end_qty) VALUES (@p0, @p1, 'TUL1', 100, 1, 2, 3, 102)", b, tag & "01")
+
+        RunClose()
+
+        Dim rows = Query("SELECT monthly, item_cd, location, CAST(bgn_qty AS int), CAST(in_qty AS int), CAST(out_qty AS int), CAST(adj_qty AS int), CAST(end_qty AS int) FROM t_io_monthly WHERE item_cd LIKE @p0 ORDER BY monthly, item_cd", tag & "%")
+        Assert.Equal({$"{a} {tag}01 TUL1 0 15 5 -1 9", $"{a} {tag}02 TUL2 0 7 0 0 7", $"{b} {tag}01 TUL1 100 5 8 4 101", $"{b} {tag}02 TUL2 7 0 3 0 4"},
+                     rows.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray)))
+        Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM t_io WHERE item_cd LIKE @p0 AND is_monthly = 0", tag & "%")))
+    End Sub
+
+    <Fact>
+    Public Sub Close_DeletesClosedRowsOlderThanKeepMonths()
+        AddIo("03", "TUL1", Today.AddYears(-1), 1, 1, 1)
+        AddIo("03", "TUL1", m5, 1, 2, 1)
+        RunClose()
+        Assert.Equal(2, CInt(Sql("SELECT SUM(io_qty) FROM t_io WHERE item_cd = @p0", tag & "03")))
+    End Sub
+
+    <Fact>
+    Public Sub UnsetClosingDay_IsWrittenWithItsDefaultAndReported()
+        Sql("DELETE FROM s_preference WHERE pref_key = 'UPDATE_CLOSING_DATE'")
+        Using ans As New DialogAnswerer, frm As New SMF8100
+            frm.Show()
+            Assert.Contains("Preference.UPDATE_CLOSING_DATE", ans.AllText)
+            Assert.False(frm.Visible)
+        End Using
+        Assert.Equal(20, getPreferenceInt("UPDATE_CLOSING_DATE"))
+    End Sub
+End Class
