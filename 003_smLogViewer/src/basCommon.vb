@@ -100,10 +100,13 @@ Module basCommon
     End Sub
 
     ''' <summary>
-    ''' Shows the form modally and returns its result.
+    ''' Shows the form modally and returns its result. The form is disposed here, on the UI
+    ''' thread, as a modal form is not disposed when it closes.
     ''' </summary>
     Public Function OpenForm(frm As Form, Optional owner As Form = Nothing) As DialogResult
-        Return frm.ShowDialog(owner)
+        Using frm
+            Return frm.ShowDialog(owner)
+        End Using
     End Function
 
     ''' <summary>

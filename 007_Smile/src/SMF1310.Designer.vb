@@ -22,7 +22,7 @@ Partial Class SMF1310
     'コード エディターを使って変更しないでください。
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(SMF1210))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(SMF1310))
         Me.lblTitle = New System.Windows.Forms.Label()
         Me.Label11 = New System.Windows.Forms.Label()
         Me.txtItemCD = New System.Windows.Forms.TextBox()
@@ -285,7 +285,7 @@ Partial Class SMF1310
         Me.txtSupResultUser.TabIndex = 18
         Me.txtSupResultUser.Text = "12345678901234567890"
         '
-        'SMF1210
+        'SMF1310
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 20.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
@@ -316,9 +316,9 @@ Partial Class SMF1310
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Margin = New System.Windows.Forms.Padding(4, 5, 4, 5)
         Me.MinimumSize = New System.Drawing.Size(500, 300)
-        Me.Name = "SMF1210"
+        Me.Name = "SMF1310"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-        Me.Text = "SMF1210"
+        Me.Text = "SMF1310"
         Me.ResumeLayout(False)
         Me.PerformLayout()
 

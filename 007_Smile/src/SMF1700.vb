@@ -326,11 +326,11 @@ Public Class SMF1700
                                  "件数:" & dtResult.Rows.Count & " " +
                                  "SQL:" + sSQL, Me.Text, cnDB)
 
-                        ' This uses the same conditions as the unexported SELECT, without the join
-                        ' to m_item.
+                        ' This uses the same conditions as the unexported SELECT; the IN stands for
+                        ' its join to m_item, so rows never written are not marked.
                         sSQL = String.Format("UPDATE t_arrival SET result_output_date=GETDATE(), result_output_user={0},
                                               update_date=GETDATE(), update_user={1}
-                                          WHERE result_output_date IS NULL AND arr_date IS NOT NULL",
+                                          WHERE result_output_date IS NULL AND arr_date IS NOT NULL AND item_cd IN (SELECT item_cd FROM m_item)",
                                              cnDB.sqlStrEsc(LoginInfo.gsUserName),
                                              cnDB.sqlStrEsc(LoginInfo.gsUserName))
 
@@ -488,7 +488,7 @@ Public Class SMF1700
 
                         sSQL = String.Format("UPDATE t_shipment SET result_output_date=GETDATE(), result_output_user={0},
                                                update_date=GETDATE(), update_user={1}
-                                           WHERE result_output_date IS NULL AND ship_date IS NOT NULL",
+                                           WHERE result_output_date IS NULL AND ship_date IS NOT NULL AND item_cd IN (SELECT item_cd FROM m_item)",
                                              cnDB.sqlStrEsc(LoginInfo.gsUserName),
                                              cnDB.sqlStrEsc(LoginInfo.gsUserName))
 

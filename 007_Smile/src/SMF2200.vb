@@ -260,7 +260,7 @@ Public Class SMF2200
                 ' or not an earlier one was added.
                 Dim sWhere As String = "1=1 "
                 sWhere &= cmd.MakeSqlString("t_io_monthly.item_cd", txtItemCD.Text, clsSqlDbIf.MatchPattern.ForwardMatch, "AND")
-                sWhere &= cmd.MakeSqlString("m_item.item_name", txtItemName.Text, clsSqlDbIf.MatchPattern.CenterMatch, "AND")
+                sWhere &= cmd.MakeSqlString("(SELECT item_name FROM m_item WHERE m_item.item_cd = t_io_monthly.item_cd)", txtItemName.Text, clsSqlDbIf.MatchPattern.CenterMatch, "AND")
                 sWhere &= cmd.MakeSqlString("t_io_monthly.location", cmbLocation.Text, clsSqlDbIf.MatchPattern.ForwardMatch, "AND")
                 sWhere &= cmd.MakeSqlString("t_io_monthly.monthly", cmbMonth.Text, clsSqlDbIf.MatchPattern.ForwardMatch, "AND")
                 'カーソル行の位置を探す

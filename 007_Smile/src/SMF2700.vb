@@ -66,13 +66,12 @@ Public Class SMF2700
                 .Columns.Clear()
 
                 Dim col1 As DataGridViewCheckBoxColumn = New DataGridViewCheckBoxColumn()
-                col1.Name = "Sel"
+                col1.Name = "SEL"
                 col1.HeaderText = "選択"
                 col1.DataPropertyName = "SEL"
                 col1.FalseValue = False
                 .Columns.Add(col1)
-                ' The column was named "Sel" but is looked up as "SEL". This works because
-                ' DataGridView column lookup by name ignores case.
+                ' Named as it is looked up: Mono's column lookup by name is case-sensitive.
                 .Columns("SEL").Visible = True
                 .Columns("SEL").ReadOnly = False
                 .Columns("SEL").Width = 45
@@ -246,7 +245,7 @@ Public Class SMF2700
         Try
             Cursor.Current = Cursors.WaitCursor
 
-            Using clsSql = New clsSqlDbIf(sqlPreference)
+            Using clsSql = New clsSqlDbIf(sqlPreference, True)
                 '------------------------------------
                 ' 表示データ取得
                 '------------------------------------

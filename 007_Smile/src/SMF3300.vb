@@ -7,11 +7,11 @@ Public Class SMF3300
         Call grdSetting.GetFormSize(Me, dgvMain)
 
         '##ログ出力
-        Call formCloseWriteLog(Me.Name, Me.Text)
+        Call formLoadWriteLog(Me.Name, Me.Text)
     End Sub
     Private Sub frmNCX7110_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
         '##ログ出力
-        Call formLoadWriteLog(Me.Name, Me.Text)
+        Call formCloseWriteLog(Me.Name, Me.Text)
         ' グリッド位置保存
         Call grdSetting.PutFormSize(Me, dgvMain)
     End Sub

@@ -195,8 +195,8 @@ Public Class SMF3500
     Private Sub btnImport_Click(sender As Object, e As EventArgs) Handles btnImport.Click
         'マスタ系インポート共通画面へ
         Dim frm As Form = New SMF3000("PLACE")
-        ' Nothing here reloads the grid after the import. The user presses 抽出 to see the new rows.
-        Call OpenForm(frm, Nothing)
+        ' An import that went through (OK) reloads the grid.
+        If OpenForm(frm, Nothing) = DialogResult.OK Then DataLoad()
     End Sub
 
 End Class

@@ -183,7 +183,7 @@ Public Class SMF3600
     Private Sub btnImport_Click(sender As Object, e As EventArgs) Handles btnImport.Click
 
         Dim frm As Form = New SMF3000("SERVE") 'Excel取込
-        OpenForm(frm, Nothing)
+        If OpenForm(frm, Nothing) = DialogResult.OK Then DataLoad()
 
     End Sub
 End Class

@@ -129,13 +129,13 @@ skip_RackPick:
                 (oTbl.Rows(ii)("location") <> gsArrivalLoca And oTbl.Rows(ii)("location") <> gsShippingLoca) Then
                 nAllocQty = 0
                 ' A row covers the rest when its free quantity is enough, otherwise it gives all
-                ' it has. For a need of 10 with free 4 then 8, the first row gives 4 and the
-                ' second gives 6.
+                ' it has (nothing when it is allocated beyond its stock). For a need of 10 with
+                ' free 4 then 8, the first row gives 4 and the second gives 6.
                 If oTbl.Rows(ii)("free_qty") >= nPickQty Then
                     nAllocQty = nPickQty
                     nPickQty = 0
                 Else
-                    nAllocQty = oTbl.Rows(ii)("free_qty")
+                    nAllocQty = Math.Max(CDec(oTbl.Rows(ii)("free_qty")), 0)
                     nPickQty -= nAllocQty
                 End If
                 If nAllocQty > 0 Then
@@ -278,9 +278,8 @@ goOutFunc:
         Else
             box = 0
             bara = qty
-            ' Without a box size, work is 0, so big and cpt stay 0 and the whole quantity is
-            ' returned as bara.
-            work = 0
+            ' Without a box size, big and cpt stay 0 and the whole quantity is returned as bara.
+            Exit Sub
         End If
 
         If containBig > 0 Then

@@ -371,7 +371,7 @@ Public Class clsRep7100
         nRet = JVRVBNETDLL.jvSetSection(pID, "page_header")
 
         'レポートタイトル
-        nRet = JVRVBNETDLL.jvSetFieldBarcode(pID, "PicQR", "PIC" & vbTab & nPickNo, nPickNo)
+        nRet = JVRVBNETDLL.jvSetFieldBarcode(pID, "PicQR", "PIC" & vbTab & nPickNo, Space(256))
         nRet = JVRVBNETDLL.jvSetFieldText(pID, "PrintDate", sPrintDTTM)
         ' Page 2 of 15 prints as "  2/ 15". On the counting pass the total is still 0.
         nRet = JVRVBNETDLL.jvSetFieldText(pID, "ThisPage", nPage.ToString.PadLeft(3) & "/" & nMaxPage.ToString.PadLeft(3))

@@ -644,6 +644,9 @@ Module jvrvbnetdll
     Public Const JV_REQ_ENDPAGE As Long = (1)
 
 
+    ' The strings the reports pass are marked LPStr (in only): Mono copies a plain ByVal String back
+    ' into the caller's variable byte-for-char, which breaks or throws on non-ASCII text. retbarcode
+    ' is a VBByRefStr buffer, as Mono cannot marshal a ByRef String (ANSI BSTR).
     ''' <summary>
     ''' Declare statements that name neither Ansi nor Unicode marshal String parameters as ANSI text
     ''' in the system code page, so characters that page cannot hold are lost; the Unicode
@@ -652,7 +655,7 @@ Module jvrvbnetdll
     ''' first call with an exception. Window and device-context handles are IntPtr here so they keep
     ''' their full width in a 64-bit process.
     ''' </summary>
-    Declare Function jvCreate Lib "jvrapi100.dll" (outdev As Integer, hwnd As IntPtr, prnHdc As IntPtr, winHdc As IntPtr, width As Integer, height As Integer, outFname As String) As Integer
+    Declare Function jvCreate Lib "jvrapi100.dll" (outdev As Integer, hwnd As IntPtr, prnHdc As IntPtr, winHdc As IntPtr, width As Integer, height As Integer, <MarshalAs(UnmanagedType.LPStr)> outFname As String) As Integer
     Declare Function jvClose Lib "jvrapi100.dll" (pid As Integer) As Integer
     Declare Function jvSetDevMode Lib "jvrapi100.dll" (pid As Integer, temporary As Integer, prnName As String, devMode As String) As Integer
     ''' <summary>
@@ -662,11 +665,11 @@ Module jvrvbnetdll
     ''' ByRef String holds for every such declaration below.
     ''' </summary>
     Declare Function jvPrintDialogEx Lib "jvrapi100.dll" (pid As Integer, prnCode As String, bufLen As Integer, ByRef rval As String) As Integer
-    Declare Function jvStartDoc Lib "jvrapi100.dll" (pid As Integer, docname As String, outFname As String) As Integer
+    Declare Function jvStartDoc Lib "jvrapi100.dll" (pid As Integer, <MarshalAs(UnmanagedType.LPStr)> docname As String, <MarshalAs(UnmanagedType.LPStr)> outFname As String) As Integer
     Declare Function jvEndPage Lib "jvrapi100.dll" (pid As Integer) As Integer
     Declare Function jvEndDoc Lib "jvrapi100.dll" (pid As Integer) As Integer
     Declare Function jvAbortDoc Lib "jvrapi100.dll" (pid As Integer) As Integer
-    Declare Function jvSetForm Lib "jvrapi100.dll" (pid As Integer, fname As String, pageno As Integer, pagekey As String, dscale As Integer, mgx As Integer, mgy As Integer) As Integer
+    Declare Function jvSetForm Lib "jvrapi100.dll" (pid As Integer, <MarshalAs(UnmanagedType.LPStr)> fname As String, pageno As Integer, pagekey As String, dscale As Integer, mgx As Integer, mgy As Integer) As Integer
     ''' <summary>
     ''' A return of 1 (JV_REQ_ENDPAGE) is a request, not an error, while the error codes are all
     ''' negative. Check the result against specific codes rather than treating every non-zero value
@@ -731,9 +734,9 @@ Module jvrvbnetdll
     Declare Function jvDrawImageData Lib "jvrapi100.dll" (pid As Integer, sx As Integer, sy As Integer, ex As Integer, ey As Integer, imgDpi As Integer, backmode As Integer, imageLength As Integer, <[In]()> imageData() As Byte) As Integer
     Declare Function jvDrawGraph Lib "jvrapi100.dll" (pid As Integer, graph As Integer, x As Integer, y As Integer, width As Integer, height As Integer, data As String, fontInfo As String, numInfo As String, info1 As String, info2 As String) As Integer
 
-    Declare Function jvSetFieldText Lib "jvrapi100.dll" (pid As Integer, flname As String, text As String) As Integer
+    Declare Function jvSetFieldText Lib "jvrapi100.dll" (pid As Integer, <MarshalAs(UnmanagedType.LPStr)> flname As String, <MarshalAs(UnmanagedType.LPStr)> text As String) As Integer
     Declare Function jvSetFieldGrid Lib "jvrapi100.dll" (pid As Integer, flname As String, row As Integer, text As String) As Integer
-    Declare Function jvSetFieldBarcode Lib "jvrapi100.dll" (pid As Integer, flname As String, text As String, ByRef retbarcode As String) As Integer
+    Declare Function jvSetFieldBarcode Lib "jvrapi100.dll" (pid As Integer, <MarshalAs(UnmanagedType.LPStr)> flname As String, <MarshalAs(UnmanagedType.LPStr)> text As String, <MarshalAs(UnmanagedType.VBByRefStr)> ByRef retbarcode As String) As Integer
     Declare Function jvSetFieldImage Lib "jvrapi100.dll" (pid As Integer, flname As String, text As String) As Integer
     Declare Function jvSetFieldImageData Lib "jvrapi100.dll" (pid As Integer, flname As String, imageLength As Integer, <[In]()> imageData() As Byte) As Integer
     Declare Function jvSetFieldGraph Lib "jvrapi100.dll" (pid As Integer, flname As String, text As String) As Integer
