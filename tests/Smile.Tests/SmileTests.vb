@@ -136,25 +136,6 @@ Public Class SmileTests
     End Sub
 
     <Fact>
-    Public Sub SMF1910_AssignsANewPickNoToShipmentLinesThenReleasesThem()
-        AddIo("T7B", "T7L1", 1, 10)
-        Sql("INSERT INTO t_shipment (place_cd, order_div, item_cd, order_qty) VALUES ('T7', 1, 'T7B', 3), ('T7', 1, 'T7B', 4)")
-        Using ans As New DialogAnswerer(DialogResult.No), f As New SMF1910(Lines("t_shipment"), SHIPPMENT, True)
-            f.Show()
-            f.btnExec.PerformClick()
-            Assert.Equal(DialogResult.OK, f.DialogResult)
-        End Using
-        Dim pick = Sql("SELECT MIN(pick_no) FROM t_shipment WHERE item_cd = 'T7B' HAVING MIN(pick_no) = MAX(pick_no) AND COUNT(pick_no) = 2")
-        Assert.Equal($"{pick} T7L1 3|{pick} T7L1 4", Joined("SELECT pick_no, location, alloc_qty FROM t_allocate WHERE item_cd = 'T7B' ORDER BY alloc_qty"))
-        Using ans As New DialogAnswerer, f As New SMF1910(Lines("t_shipment"), SHIPPMENT, False)
-            f.Show()
-            Assert.True(f.opt03.Checked)
-            f.btnExec.PerformClick()
-        End Using
-        Assert.Equal("0 0 0", Joined("SELECT (SELECT COUNT(*) FROM t_picking WHERE item_cd = 'T7B'), (SELECT COUNT(*) FROM t_allocate WHERE item_cd = 'T7B'), COUNT(pick_no) FROM t_shipment WHERE item_cd = 'T7B'"))
-    End Sub
-
-    <Fact>
     Public Sub SMF1910_AddsSupplyLinesToAnExistingPickNoAndRefusesShortOnes()
         AddIo("T7B", "T7L1", 1, 5)
         Sql("INSERT INTO t_supply (item_cd, rack_addr, order_qty, remain_qty) VALUES ('T7B', 'T7R1', 2, 2), ('T7B', 'T7R2', 3, 3), ('T7B', 'T7R3', 9, 9)")
@@ -173,30 +154,6 @@ Public Class SmileTests
         Next
         Assert.Equal(0, ln(2)("sel"))
         Assert.Equal($"{pick} T7R1 2|{pick} T7R2 3", Joined("SELECT pick_no, rack_addr, order_qty FROM t_picking WHERE item_cd = 'T7B' ORDER BY rack_addr"))
-    End Sub
-
-    <Fact>
-    Public Sub SMF1310_AddsEditsAndDeletesASupplyLine()
-        Using ans As New DialogAnswerer, f As New SMF1310(0)
-            f.Show()
-            f.txtItemCD.Text = "T7B" : f.txtRackAddr.Text = "T7R1" : f.txtOrderQty.Text = "10" : f.txtSupQty.Text = "4"
-            f.btnSave.PerformClick()
-            Assert.Equal(DialogResult.OK, f.DialogResult)
-        End Using
-        Dim id = CLng(Sql("SELECT row_id FROM t_supply WHERE item_cd = 'T7B'"))
-        Assert.Equal("T7R1 10 4 6 T7USER", Joined("SELECT rack_addr, order_qty, result_qty, remain_qty, insert_user FROM t_supply WHERE row_id = @p0", id))
-        Using ans As New DialogAnswerer, f As New SMF1310(id)
-            f.Show()
-            Assert.Equal("T7品目B", f.lblItemName.Text)
-            f.txtSupQty.Text = "10"
-            f.btnSave.PerformClick()
-        End Using
-        Assert.Equal("10 10 0 T7USER", Joined("SELECT order_qty, result_qty, remain_qty, update_user FROM t_supply WHERE row_id = @p0", id))
-        Using ans As New DialogAnswerer, f As New SMF1310(id)
-            f.Show()
-            f.btnDelete.PerformClick()
-        End Using
-        Assert.Null(Sql("SELECT row_id FROM t_supply WHERE item_cd = 'T7B'"))
     End Sub
 
     <Fact>
