@@ -51,37 +51,23 @@ Public Class SMF1100
                 .Columns.Clear()
                 .Columns.Add(New DataGridViewCheckBoxColumn With {.Name = "sel", .HeaderText = "選択", .DataPropertyName = "sel", .TrueValue = 1, .FalseValue = 0, .Width = 45})
             End With
-            AddColumn("row_id", "行ID", 60, "0")
-            AddColumn("plan_date", "入荷予定日", 90, CON_FMT_DATE)
-            AddColumn("order_div_name", "区分", 90, "")
-            AddColumn("table_no", "テーブルNO", 90, "")
-            AddColumn("line_no", "行NO", 60, "")
-            AddColumn("order_no", "伝票NO", 100, "")
-            AddColumn("supplier", "仕入先", 120, "")
-            AddColumn("item_cd", "アイテムNO", 120, "")
-            AddColumn("item_name", "アイテム名", 200, "")
-            AddColumn("order_qty", "予定数", 70, NUM_FMT)
-            AddColumn("result_qty", "実績数", 70, NUM_FMT)
-            AddColumn("arr_date", "入荷日", 90, CON_FMT_DATE)
-            AddColumn("serve_name", "配膳先", 120, "")
-            AddColumn("memo", "摘要", 150, "")
+            AddGridColumn(dgvMain, "row_id", "行ID", 60, "0")
+            AddGridColumn(dgvMain, "plan_date", "入荷予定日", 90, CON_FMT_DATE)
+            AddGridColumn(dgvMain, "order_div_name", "区分", 90, "")
+            AddGridColumn(dgvMain, "table_no", "テーブルNO", 90, "")
+            AddGridColumn(dgvMain, "line_no", "行NO", 60, "")
+            AddGridColumn(dgvMain, "order_no", "伝票NO", 100, "")
+            AddGridColumn(dgvMain, "supplier", "仕入先", 120, "")
+            AddGridColumn(dgvMain, "item_cd", "アイテムNO", 120, "")
+            AddGridColumn(dgvMain, "item_name", "アイテム名", 200, "")
+            AddGridColumn(dgvMain, "order_qty", "予定数", 70, NUM_FMT)
+            AddGridColumn(dgvMain, "result_qty", "実績数", 70, NUM_FMT)
+            AddGridColumn(dgvMain, "arr_date", "入荷日", 90, CON_FMT_DATE)
+            AddGridColumn(dgvMain, "serve_name", "配膳先", 120, "")
+            AddGridColumn(dgvMain, "memo", "摘要", 150, "")
         Catch ex As Exception
             MessageShow(LogDiv.MsgError, "画面初期化時にエラーが発生しました。" & vbCrLf & ex.Message, Me.Text)
         End Try
-    End Sub
-
-    ''' <summary>
-    ''' One read-only column bound to the field of the same name; a format aligns it right.
-    ''' </summary>
-    Private Sub AddColumn(sName As String, sHeader As String, nWidth As Integer, sFormat As String)
-        Dim col As DataGridViewColumn = dgvMain.Columns(dgvMain.Columns.Add(sName, sHeader))
-        col.DataPropertyName = sName
-        col.Width = nWidth
-        col.ReadOnly = True
-        col.SortMode = DataGridViewColumnSortMode.NotSortable
-        col.DefaultCellStyle.BackColor = themeColor.colReadonly
-        col.DefaultCellStyle.Alignment = If(sFormat = "", DataGridViewContentAlignment.MiddleLeft, DataGridViewContentAlignment.MiddleRight)
-        col.DefaultCellStyle.Format = sFormat
     End Sub
 
     Private Sub btnFillter_Click(sender As Object, e As EventArgs) Handles btnFillter.Click
@@ -113,7 +99,7 @@ Public Class SMF1100
                     If IsDate(dtpBgn.Text) Then cmd.Parameters.AddWithValue("@bgn", CDate(dtpBgn.Text).Date)
                     If IsDate(dtpEnd.Text) Then cmd.Parameters.AddWithValue("@end", CDate(dtpEnd.Text).Date.AddDays(1))
                     cmd.Parameters.AddWithValue("@div", cmbOrderDiv.Text)
-                    cmd.Parameters.AddWithValue("@item", txtItemCD.Text.Replace("[", "[[]").Replace("%", "[%]").Replace("_", "[_]") & "%")
+                    cmd.Parameters.AddWithValue("@item", LikeParamText(txtItemCD.Text) & "%")
                     dtMain.Clear()
                     Using da As New SqlDataAdapter(cmd)
                         da.Fill(dtMain)

@@ -55,38 +55,24 @@ Public Class SMF1300
                 .Columns.Clear()
                 .Columns.Add(New DataGridViewCheckBoxColumn With {.Name = "sel", .HeaderText = "選択", .DataPropertyName = "sel", .TrueValue = 1, .FalseValue = 0, .Width = 45})
             End With
-            AddColumn("row_id", "行ID", 60, "0")
-            AddColumn("pick_no", "ピックNO", 80, "0")
-            AddColumn("plan_date", "納期", 90, CON_FMT_DATE)
-            AddColumn("table_no", "テーブルNO", 90, "")
-            AddColumn("line_no", "行NO", 60, "")
-            AddColumn("order_no", "伝票NO", 100, "")
-            AddColumn("item_cd", "アイテムNO", 120, "")
-            AddColumn("item_name", "アイテム名", 200, "")
-            AddColumn("rack_addr", "棚番地", 100, "")
-            AddColumn("order_qty", "指示数", 70, NUM_FMT)
-            AddColumn("result_qty", "実績数", 70, NUM_FMT)
-            AddColumn("remain_qty", "残数", 70, NUM_FMT)
-            AddColumn("done_date", "出荷日", 90, CON_FMT_DATE)
-            AddColumn("serve_name", "配膳先", 120, "")
-            AddColumn("memo", "摘要", 150, "")
+            AddGridColumn(dgvMain, "row_id", "行ID", 60, "0")
+            AddGridColumn(dgvMain, "pick_no", "ピックNO", 80, "0")
+            AddGridColumn(dgvMain, "plan_date", "納期", 90, CON_FMT_DATE)
+            AddGridColumn(dgvMain, "table_no", "テーブルNO", 90, "")
+            AddGridColumn(dgvMain, "line_no", "行NO", 60, "")
+            AddGridColumn(dgvMain, "order_no", "伝票NO", 100, "")
+            AddGridColumn(dgvMain, "item_cd", "アイテムNO", 120, "")
+            AddGridColumn(dgvMain, "item_name", "アイテム名", 200, "")
+            AddGridColumn(dgvMain, "rack_addr", "棚番地", 100, "")
+            AddGridColumn(dgvMain, "order_qty", "指示数", 70, NUM_FMT)
+            AddGridColumn(dgvMain, "result_qty", "実績数", 70, NUM_FMT)
+            AddGridColumn(dgvMain, "remain_qty", "残数", 70, NUM_FMT)
+            AddGridColumn(dgvMain, "done_date", "出荷日", 90, CON_FMT_DATE)
+            AddGridColumn(dgvMain, "serve_name", "配膳先", 120, "")
+            AddGridColumn(dgvMain, "memo", "摘要", 150, "")
         Catch ex As Exception
             MessageShow(LogDiv.MsgError, "画面初期化時にエラーが発生しました。" & vbCrLf & ex.Message, Me.Text)
         End Try
-    End Sub
-
-    ''' <summary>
-    ''' One read-only column bound to the field of the same name; a format aligns it right.
-    ''' </summary>
-    Private Sub AddColumn(sName As String, sHeader As String, nWidth As Integer, sFormat As String)
-        Dim col As DataGridViewColumn = dgvMain.Columns(dgvMain.Columns.Add(sName, sHeader))
-        col.DataPropertyName = sName
-        col.Width = nWidth
-        col.ReadOnly = True
-        col.SortMode = DataGridViewColumnSortMode.NotSortable
-        col.DefaultCellStyle.BackColor = themeColor.colReadonly
-        col.DefaultCellStyle.Alignment = If(sFormat = "", DataGridViewContentAlignment.MiddleLeft, DataGridViewContentAlignment.MiddleRight)
-        col.DefaultCellStyle.Format = sFormat
     End Sub
 
     ''' <summary>
@@ -142,7 +128,7 @@ Public Class SMF1300
                 Using cmd As SqlCommand = fdc.CreatSqlCommand(sSql & " ORDER BY " & sDate & ", S.row_id")
                     If IsDate(dtpBgn.Text) Then cmd.Parameters.AddWithValue("@bgn", CDate(dtpBgn.Text).Date)
                     If IsDate(dtpEnd.Text) Then cmd.Parameters.AddWithValue("@end", CDate(dtpEnd.Text).Date.AddDays(1))
-                    cmd.Parameters.AddWithValue("@item", txtItemCD.Text.Replace("[", "[[]").Replace("%", "[%]").Replace("_", "[_]") & "%")
+                    cmd.Parameters.AddWithValue("@item", LikeParamText(txtItemCD.Text) & "%")
                     cmd.Parameters.AddWithValue("@pick", CLng(Val(txtPickNo.Text)))
                     dtMain = New DataTable
                     Using da As New SqlDataAdapter(cmd)
@@ -195,9 +181,7 @@ Public Class SMF1300
             MessageShow(LogDiv.MsgWarning, If(bNewMode, "ピックNOが割当済の行が選択されています。", "ピックNOが未割当の行が選択されています。"), Me.Text)
             Exit Sub
         End If
-        Using frm As New SMF1910(drSel, nMode, bNewMode)
-            OpenForm(frm, Me)
-        End Using
+        OpenForm(New SMF1910(drSel, nMode, bNewMode), Me)
         DataLoad()
     End Sub
 
@@ -214,17 +198,13 @@ Public Class SMF1300
     End Sub
 
     Private Sub btnAdd_Click(sender As Object, e As EventArgs) Handles btnAdd.Click
-        Using frm As New SMF1310(0)
-            OpenForm(frm, Me)
-        End Using
+        OpenForm(New SMF1310(0), Me)
         DataLoad()
     End Sub
 
     Private Sub btnEdit_Click(sender As Object, e As EventArgs) Handles btnEdit.Click
         If nMode <> SUPPLYMENT OrElse dgvMain.CurrentRow Is Nothing Then Exit Sub
-        Using frm As New SMF1310(CLng(dgvMain.CurrentRow.Cells("row_id").Value))
-            OpenForm(frm, Me)
-        End Using
+        OpenForm(New SMF1310(CLng(dgvMain.CurrentRow.Cells("row_id").Value)), Me)
         DataLoad()
     End Sub
 

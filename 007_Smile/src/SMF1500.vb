@@ -46,31 +46,17 @@ Public Class SMF1500
                 .RowTemplate.Height = 25
                 .Columns.Clear()
             End With
-            AddColumn("item_cd", "アイテムNO", 120, "")
-            AddColumn("item_name", "アイテム名", 180, "")
-            AddColumn("item_spec", "仕様", 120, "")
-            AddColumn("bgn_qty", "月初在庫", 80, NUM_FMT)
-            AddColumn("in_qty", "増加数", 80, NUM_FMT)
-            AddColumn("out_qty", "減少数", 80, NUM_FMT)
-            AddColumn("adj_qty", "調整数", 80, NUM_FMT)
-            AddColumn("now_qty", "現在庫数", 80, NUM_FMT)
+            AddGridColumn(dgvMain, "item_cd", "アイテムNO", 120, "")
+            AddGridColumn(dgvMain, "item_name", "アイテム名", 180, "")
+            AddGridColumn(dgvMain, "item_spec", "仕様", 120, "")
+            AddGridColumn(dgvMain, "bgn_qty", "月初在庫", 80, NUM_FMT)
+            AddGridColumn(dgvMain, "in_qty", "増加数", 80, NUM_FMT)
+            AddGridColumn(dgvMain, "out_qty", "減少数", 80, NUM_FMT)
+            AddGridColumn(dgvMain, "adj_qty", "調整数", 80, NUM_FMT)
+            AddGridColumn(dgvMain, "now_qty", "現在庫数", 80, NUM_FMT)
         Catch ex As Exception
             MessageShow(LogDiv.MsgError, "画面初期化時にエラーが発生しました。" & vbCrLf & ex.Message, Me.Text)
         End Try
-    End Sub
-
-    ''' <summary>
-    ''' One read-only column bound to the field of the same name; a format makes it a right-aligned
-    ''' quantity.
-    ''' </summary>
-    Private Sub AddColumn(sName As String, sHeader As String, nWidth As Integer, sFormat As String)
-        Dim col As DataGridViewColumn = dgvMain.Columns(dgvMain.Columns.Add(sName, sHeader))
-        col.DataPropertyName = sName
-        col.Width = nWidth
-        col.SortMode = DataGridViewColumnSortMode.NotSortable
-        col.DefaultCellStyle.BackColor = themeColor.colReadonly
-        col.DefaultCellStyle.Alignment = If(sFormat = "", DataGridViewContentAlignment.MiddleLeft, DataGridViewContentAlignment.MiddleRight)
-        col.DefaultCellStyle.Format = sFormat
     End Sub
 
     Private Sub btnFillter_Click(sender As Object, e As EventArgs) Handles btnFillter.Click
@@ -96,8 +82,8 @@ Public Class SMF1500
                          GROUP BY GST.item_cd, m_item.item_name, m_item.item_spec
                          HAVING  SUM(GST.now_qty) <> 0
                          ORDER BY GST.item_cd")
-                    cmd.Parameters.AddWithValue("@item", LikeText(txtItemCD.Text) & "%")
-                    cmd.Parameters.AddWithValue("@name", "%" & LikeText(txtItemName.Text) & "%")
+                    cmd.Parameters.AddWithValue("@item", LikeParamText(txtItemCD.Text) & "%")
+                    cmd.Parameters.AddWithValue("@name", "%" & LikeParamText(txtItemName.Text) & "%")
                     dtMain.Clear()
                     Using da As New SqlDataAdapter(cmd)
                         da.Fill(dtMain)
@@ -112,10 +98,6 @@ Public Class SMF1500
             Cursor.Current = Cursors.Default
         End Try
     End Sub
-
-    Private Function LikeText(s As String) As String
-        Return s.Replace("[", "[[]").Replace("%", "[%]").Replace("_", "[_]")
-    End Function
 
     Private Sub btnLocation_Click(sender As Object, e As EventArgs) Handles btnLocation.Click
         If dgvMain.CurrentRow IsNot Nothing Then

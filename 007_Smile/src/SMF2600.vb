@@ -53,21 +53,10 @@ Public Class SMF2600
             col.DefaultCellStyle.BackColor = themeColor.colInput
             .Columns.Add(col)
         End With
-        AddColumn("location", "ロケ", 150, "")
-        AddColumn("item_cnt", "アイテム数", 100, NUM_FMT)
-        AddColumn("now_qty", "現在庫数", 100, NUM_FMT)
-        AddColumn("status", "棚卸状況", 100, "")
-    End Sub
-
-    Private Sub AddColumn(sName As String, sHeader As String, nWidth As Integer, sFormat As String)
-        Dim col As DataGridViewColumn = dgvMain.Columns(dgvMain.Columns.Add(sName, sHeader))
-        col.DataPropertyName = sName
-        col.Width = nWidth
-        col.ReadOnly = True
-        col.SortMode = DataGridViewColumnSortMode.NotSortable
-        col.DefaultCellStyle.BackColor = themeColor.colReadonly
-        col.DefaultCellStyle.Alignment = If(sFormat = "", DataGridViewContentAlignment.MiddleLeft, DataGridViewContentAlignment.MiddleRight)
-        col.DefaultCellStyle.Format = sFormat
+        AddGridColumn(dgvMain, "location", "ロケ", 150, "")
+        AddGridColumn(dgvMain, "item_cnt", "アイテム数", 100, NUM_FMT)
+        AddGridColumn(dgvMain, "now_qty", "現在庫数", 100, NUM_FMT)
+        AddGridColumn(dgvMain, "status", "棚卸状況", 100, "")
     End Sub
 
     Private Sub btnFillter_Click(sender As Object, e As EventArgs) Handles btnFillter.Click
@@ -87,7 +76,7 @@ Public Class SMF2600
                          WHERE   STK.location LIKE @loca
                          ORDER BY STK.location")
                     cmd.Parameters.AddWithValue("@month", lblMonth.Text)
-                    cmd.Parameters.AddWithValue("@loca", txtLocation.Text.Replace("[", "[[]").Replace("%", "[%]").Replace("_", "[_]") & "%")
+                    cmd.Parameters.AddWithValue("@loca", LikeParamText(txtLocation.Text) & "%")
                     dtMain = New DataTable
                     Using da As New SqlDataAdapter(cmd)
                         da.Fill(dtMain)

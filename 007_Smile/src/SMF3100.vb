@@ -42,22 +42,12 @@ Public Class SMF3100
             .Columns.Clear()
         End With
         'カラム定義
-        AddCol("item_cd", "品目CD", 120, False)
-        AddCol("item_name", "品名", 200, False)
-        AddCol("item_spec", "規格", 150, False)
-        AddCol("box_qty", "箱入数", 70, True)
-        AddCol("big_qty", "ボール入数", 70, True)
-        AddCol("cpt_qty", "ケース入数", 70, True)
-    End Sub
-
-    Private Sub AddCol(sName As String, sHeader As String, nWidth As Integer, bNum As Boolean)
-        With Me.dgvMain.Columns(Me.dgvMain.Columns.Add(sName, sHeader))
-            .DataPropertyName = sName
-            .SortMode = DataGridViewColumnSortMode.NotSortable
-            .Width = nWidth
-            .DefaultCellStyle.Alignment = If(bNum, DataGridViewContentAlignment.MiddleRight, DataGridViewContentAlignment.MiddleLeft)
-            .DefaultCellStyle.BackColor = themeColor.colReadonly
-        End With
+        AddGridColumn(dgvMain, "item_cd", "品目CD", 120, "")
+        AddGridColumn(dgvMain, "item_name", "品名", 200, "")
+        AddGridColumn(dgvMain, "item_spec", "規格", 150, "")
+        AddGridColumn(dgvMain, "box_qty", "箱入数", 70, NUM_FMT)
+        AddGridColumn(dgvMain, "big_qty", "ボール入数", 70, NUM_FMT)
+        AddGridColumn(dgvMain, "cpt_qty", "ケース入数", 70, NUM_FMT)
     End Sub
 
     ''' <summary>

@@ -42,20 +42,10 @@ Public Class SMF3200
             .Columns.Clear()
         End With
         'カラム定義
-        AddCol("place_cd", "拠点CD", 70, False)
-        AddCol("item_cd", "品目CD", 120, False)
-        AddCol("item_name", "品名", 180, False)
-        AddCol("rack_addr", "棚番地", 120, False)
-    End Sub
-
-    Private Sub AddCol(sName As String, sHeader As String, nWidth As Integer, bNum As Boolean)
-        With Me.dgvMain.Columns(Me.dgvMain.Columns.Add(sName, sHeader))
-            .DataPropertyName = sName
-            .SortMode = DataGridViewColumnSortMode.NotSortable
-            .Width = nWidth
-            .DefaultCellStyle.Alignment = If(bNum, DataGridViewContentAlignment.MiddleRight, DataGridViewContentAlignment.MiddleLeft)
-            .DefaultCellStyle.BackColor = themeColor.colReadonly
-        End With
+        AddGridColumn(dgvMain, "place_cd", "拠点CD", 70, "")
+        AddGridColumn(dgvMain, "item_cd", "品目CD", 120, "")
+        AddGridColumn(dgvMain, "item_name", "品名", 180, "")
+        AddGridColumn(dgvMain, "rack_addr", "棚番地", 120, "")
     End Sub
 
     ''' <summary>

@@ -300,6 +300,27 @@ goOutFunc:
     End Sub
 
 
+    ''' <summary>
+    ''' One read-only grid column bound to the field of the same name; a format aligns it right.
+    ''' </summary>
+    Public Sub AddGridColumn(dgv As DataGridView, sName As String, sHeader As String, nWidth As Integer, sFormat As String)
+        Dim col As DataGridViewColumn = dgv.Columns(dgv.Columns.Add(sName, sHeader))
+        col.DataPropertyName = sName
+        col.Width = nWidth
+        col.ReadOnly = True
+        col.SortMode = DataGridViewColumnSortMode.NotSortable
+        col.DefaultCellStyle.BackColor = themeColor.colReadonly
+        col.DefaultCellStyle.Alignment = If(sFormat = "", DataGridViewContentAlignment.MiddleLeft, DataGridViewContentAlignment.MiddleRight)
+        col.DefaultCellStyle.Format = sFormat
+    End Sub
+
+    ''' <summary>
+    ''' Text typed into a filter, for a LIKE parameter: its wildcards match themselves.
+    ''' </summary>
+    Public Function LikeParamText(sValue As String) As String
+        Return sValue.Replace("[", "[[]").Replace("%", "[%]").Replace("_", "[_]")
+    End Function
+
     Public Structure themeColor
         '背景色用
         Public Shared ReadOnly colError As Color = Color.Red
