@@ -1,5 +1,4 @@
 Imports System.Data.SqlClient
-Imports smLogViewer
 
 ' The database through clsSqlDbIf as the programs use it, against the SQL Server stand-in (stubs/sqlserver/start.sh).
 Public Class DbTests

@@ -1,6 +1,5 @@
 Imports System.ComponentModel
 Imports System.Reflection
-Imports DrabeNor
 
 ''' <summary>
 ''' The rules that 002's controls rest on, through the controls as a form holds them.

@@ -14,20 +14,6 @@ Public Class SmileTests
         {"INV_MONTH", "ARR_LOCA", "SHIP_LOCA", "RESULT_EXPORT_FOLDER"}.ToDictionary(Function(k) k, Function(k) getPreferenceStr(k))
     Private ReadOnly saved As Object() = {gsMyTermID, gsMyPlaceCd, gsArrivalLoca, gsShippingLoca, gbPickIncludeArrival, LoginInfo}
 
-    Private Shared Function Rows(text As String, ParamArray values() As Object) As DataTable
-        Dim dt As New DataTable
-        Using db As New clsSqlDbIf(sqlPreference, True), cmd = db.CreatSqlCommand(text)
-            For i = 0 To values.Length - 1 : cmd.Parameters.AddWithValue("@p" & i, values(i)) : Next
-            Call New SqlClient.SqlDataAdapter(cmd).Fill(dt)
-        End Using
-        Return dt
-    End Function
-
-    Private Shared Function Sql(text As String, ParamArray values() As Object) As Object
-        Dim dt = Rows(text, values)
-        Return If(dt.Rows.Count > 0, dt.Rows(0)(0), Nothing)
-    End Function
-
     Private Shared Function N(o As Object) As String
         If TypeOf o Is Decimal Then Return CDec(o).ToString("0.###")
         If TypeOf o Is Date Then Return CDate(o).ToString("yyyy/MM/dd")

@@ -7,13 +7,6 @@ Public Class ImportTests
 
     Private ReadOnly file As String = IO.Path.Combine(IO.Path.GetTempPath(), "T10import.xlsx")
 
-    Private Shared Function Sql(text As String, ParamArray values() As Object) As Object
-        Using db As New clsSqlDbIf(sqlPreference, True), cmd = db.CreatSqlCommand(text)
-            For i = 0 To values.Length - 1 : cmd.Parameters.AddWithValue("@p" & i, values(i)) : Next
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
-
     ''' <summary>Writes the rows from row 2 of a new workbook, imports it as kind; returns the messages shown.</summary>
     Private Function Import(kind As String, ParamArray rows()() As Object) As String
         Using wb As New XLWorkbook
@@ -56,14 +49,14 @@ Public Class ImportTests
 
         Assert.Contains("2件を取り込みました。", Import("PLACE", {"T10P1", "拠点1"}, {"T10P2", "拠点2"}))
         Import("PLACE", {"T10P1", "拠点1改"})
-        Assert.Equal("T10P1 拠点1改 T10P2 拠点2", String.Join(" ", From r As DataRow In Table("SELECT * FROM m_place WHERE place_cd LIKE 'T10P_' ORDER BY place_cd").Rows Select r(0) & " " & r(1)))
+        Assert.Equal("T10P1 拠点1改 T10P2 拠点2", String.Join(" ", From r As DataRow In Rows("SELECT * FROM m_place WHERE place_cd LIKE 'T10P_' ORDER BY place_cd").Rows Select r(0) & " " & r(1)))
         Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM l_log WHERE prog_id = 'SMF3000' AND user_name = 'T10USER' AND contents LIKE '拠点マスタ取込: 2件%'")))
     End Sub
 
     <Fact>
     Public Sub Serve_RowsLand()
         Import("SERVE", {"T10P", "T10S1", "配膳1"}, {"T10P", "T10S2", "配膳2"})
-        Assert.Equal("T10S1 配膳1 T10S2 配膳2", String.Join(" ", From r As DataRow In Table("SELECT * FROM m_serve WHERE place_cd = 'T10P' ORDER BY serve_id").Rows Select r("serve_id") & " " & r("serve_name")))
+        Assert.Equal("T10S1 配膳1 T10S2 配膳2", String.Join(" ", From r As DataRow In Rows("SELECT * FROM m_serve WHERE place_cd = 'T10P' ORDER BY serve_id").Rows Select r("serve_id") & " " & r("serve_name")))
     End Sub
 
     <Fact>
@@ -100,8 +93,8 @@ Public Class ImportTests
         Dim d As New Date(2030, 1, 15)
         Import("ARRIVAL", {"入荷", "T10P", 1, d, "依頼者", "T1", "1", "O1", "仕入先", "T10A", "規格", "個", 10, "T10S", "", "", "メモ"},
                           {"出荷", "T10P", 2, d, "", "T2", "2", "O2", "", "T10A", "", "", 5, "T10S"})
-        Dim a = Table("SELECT * FROM t_arrival WHERE item_cd = 'T10A'").Rows.Cast(Of DataRow).Single
-        Dim s = Table("SELECT * FROM t_shipment WHERE item_cd = 'T10A'").Rows.Cast(Of DataRow).Single
+        Dim a = Rows("SELECT * FROM t_arrival WHERE item_cd = 'T10A'").Rows.Cast(Of DataRow).Single
+        Dim s = Rows("SELECT * FROM t_shipment WHERE item_cd = 'T10A'").Rows.Cast(Of DataRow).Single
         Assert.Equal("T10P 1 2030/01/15 T1 O1 仕入先 10 0 T10S メモ", String.Join(" ", a("place_cd"), a("order_div"), CDate(a("plan_date")).ToString("yyyy/MM/dd"), a("table_no"), a("order_no"), a("supplier"), CInt(a("order_qty")), CInt(a("result_qty")), a("serve_id"), a("memo")))
         Assert.Equal("2 5 5 0 T10S True", String.Join(" ", s("order_div"), CInt(s("order_qty")), CInt(s("remain_qty")), CInt(s("result_qty")), s("serve_id"), IsDBNull(s("pick_no"))))
     End Sub
@@ -111,14 +104,8 @@ Public Class ImportTests
         Sql("INSERT INTO t_io (item_cd, location, io_qty, io_div, is_monthly, io_date) VALUES ('T10A', 'T10L1', 4, 1, 0, GETDATE())")
         Import("STOCK", {"T10A", "T10L1", 10}, {"T10A", "T10L2", 3})
         Import("STOCK", {"T10A", "T10L1", 7})
-        Assert.Equal("T10L1 7 T10L2 3", String.Join(" ", From r As DataRow In Table("SELECT location, now_qty FROM dbo.GetStock('T10A', '') ORDER BY location").Rows Select r(0) & " " & CInt(r(1))))
+        Assert.Equal("T10L1 7 T10L2 3", String.Join(" ", From r As DataRow In Rows("SELECT location, now_qty FROM dbo.GetStock('T10A', '') ORDER BY location").Rows Select r(0) & " " & CInt(r(1))))
         Assert.Equal(3, CInt(Sql("SELECT COUNT(*) FROM t_io WHERE item_cd = 'T10A' AND io_div = 9 AND io_user = 'T10USER'")))
     End Sub
 
-    Private Shared Function Table(text As String) As DataTable
-        Table = New DataTable
-        Using db As New clsSqlDbIf(sqlPreference, True)
-            db.GetDataAll(Table, text)
-        End Using
-    End Function
 End Class

@@ -1,6 +1,5 @@
 Imports System.IO
 Imports System.Data.SqlClient
-Imports Smile
 
 ' Pick numbers from SMF1300 and the lists of clsRep7100 / clsRep7200, printed directly and through the
 ' preview, as the print-engine stand-in (stubs/jvrapi) writes them; against the SQL Server stand-in
@@ -17,30 +16,19 @@ Public Class ReportTests
         gsMyPlaceCd = "T8"
         ioDivArrval = "入庫"
         Dispose()
-        Exec("INSERT INTO m_item (item_cd, item_name, box_qty, big_qty, cpt_qty) VALUES ('T8ITEM1', 'T8品目一', 12, 4, 2), ('T8ITEM2', 'T8品目二', 10, 0, 0)")
-        Exec("INSERT INTO m_serve (place_cd, serve_id, serve_name) VALUES ('T8', 'T8SV', 'T8配膳')")
-        Exec("INSERT INTO m_rack_addr (place_cd, item_cd, rack_addr) VALUES ('T8', 'T8ITEM1', 'T8-R01')")
-        Exec("INSERT INTO t_io (item_cd, location, io_qty, io_div, io_date, is_monthly) VALUES ('T8ITEM1', 'T8LOC1', 100, 1, @p0, 0), ('T8ITEM2', 'T8LOC2', 50, 1, @p0, 0)", Now)
+        Rows("INSERT INTO m_item (item_cd, item_name, box_qty, big_qty, cpt_qty) VALUES ('T8ITEM1', 'T8品目一', 12, 4, 2), ('T8ITEM2', 'T8品目二', 10, 0, 0)")
+        Rows("INSERT INTO m_serve (place_cd, serve_id, serve_name) VALUES ('T8', 'T8SV', 'T8配膳')")
+        Rows("INSERT INTO m_rack_addr (place_cd, item_cd, rack_addr) VALUES ('T8', 'T8ITEM1', 'T8-R01')")
+        Rows("INSERT INTO t_io (item_cd, location, io_qty, io_div, io_date, is_monthly) VALUES ('T8ITEM1', 'T8LOC1', 100, 1, @p0, 0), ('T8ITEM2', 'T8LOC2', 50, 1, @p0, 0)", Now)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each t In {"t_picking", "t_allocate", "t_shipment", "t_arrival", "t_supply", "t_io", "m_rack_addr", "m_item"}
-            Exec("DELETE FROM " & t & " WHERE item_cd LIKE 'T8%'")
+            Rows("DELETE FROM " & t & " WHERE item_cd LIKE 'T8%'")
         Next
-        Exec("DELETE FROM m_serve WHERE place_cd = 'T8'")
-        Exec("DELETE FROM l_log WHERE user_name = 'T8USER'")
+        Rows("DELETE FROM m_serve WHERE place_cd = 'T8'")
+        Rows("DELETE FROM l_log WHERE user_name = 'T8USER'")
     End Sub
-
-    Private Shared Function Exec(sql As String, ParamArray vals() As Object) As DataTable
-        Using db As New clsSqlDbIf(sqlPreference, True), cmd = db.CreatSqlCommand(sql), da As New SqlDataAdapter(cmd)
-            For i = 0 To vals.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, vals(i))
-            Next
-            Dim dt As New DataTable
-            da.Fill(dt)
-            Return dt
-        End Using
-    End Function
 
     ' Ticks every row of a list screen's grid.
     Private Shared Sub TickAll(dgv As DataGridView)
@@ -72,7 +60,7 @@ Public Class ReportTests
 
     <Fact>
     Public Sub PicksShipmentLinesAndPrintsThePickingList()
-        Exec("INSERT INTO t_shipment (place_cd, order_div, order_qty, remain_qty, plan_date, table_no, line_no, order_no, item_cd, serve_id, memo) VALUES " &
+        Rows("INSERT INTO t_shipment (place_cd, order_div, order_qty, remain_qty, plan_date, table_no, line_no, order_no, item_cd, serve_id, memo) VALUES " &
              "('T8', 1, 31, 31, @p0, 'T8TB', '1', 'T8ORD1', 'T8ITEM1', 'T8SV', 'T8メモ'), ('T8', 1, 7, 7, @p0, 'T8TB', '2', 'T8ORD2', 'T8ITEM2', 'T8SV', NULL)", Today)
         Using frm As New SMF1300, ans As New DialogAnswerer(DialogResult.Yes), drv = Driver()
             frm.Show()
@@ -82,11 +70,11 @@ Public Class ReportTests
             File.Delete(PrinterFile)
             frm.btnAssign.PerformClick()
 
-            Dim nPick As Long = Exec("SELECT pick_no FROM t_shipment WHERE item_cd = 'T8ITEM1'").Rows(0)(0)
-            Dim dtPick = Exec("SELECT location, order_qty, is_allocate FROM t_picking WHERE pick_no = @p0 ORDER BY location", nPick)
+            Dim nPick As Long = Rows("SELECT pick_no FROM t_shipment WHERE item_cd = 'T8ITEM1'").Rows(0)(0)
+            Dim dtPick = Rows("SELECT location, order_qty, is_allocate FROM t_picking WHERE pick_no = @p0 ORDER BY location", nPick)
             Assert.Equal({"T8LOC1 31 1", "T8LOC2 7 1"}, dtPick.Rows.Cast(Of DataRow).Select(Function(r) $"{r(0)} {CInt(r(1))} {r(2)}"))
-            Assert.Equal(38, CInt(Exec("SELECT SUM(alloc_qty) FROM t_allocate WHERE pick_no = @p0", nPick).Rows(0)(0)))
-            Assert.Equal(2, Exec("SELECT row_id FROM t_shipment WHERE pick_no = @p0 AND remain_qty = order_qty", nPick).Rows.Count)
+            Assert.Equal(38, CInt(Rows("SELECT SUM(alloc_qty) FROM t_allocate WHERE pick_no = @p0", nPick).Rows(0)(0)))
+            Assert.Equal(2, Rows("SELECT row_id FROM t_shipment WHERE pick_no = @p0 AND remain_qty = order_qty", nPick).Rows.Count)
             Assert.Contains("ピッキングリストを 1枚 印刷しました。", ans.AllText)
 
             Dim sText As String = File.ReadAllText(PrinterFile)
@@ -111,8 +99,8 @@ Public Class ReportTests
             TickAll(frm.dgvMain)
             frm.btnRelease.PerformClick()
             Assert.Contains("ピックリストを解除しました。", ans.AllText)
-            Assert.Equal(0, Exec("SELECT pick_no FROM t_picking WHERE pick_no = @p0 UNION ALL SELECT pick_no FROM t_allocate WHERE pick_no = @p0", nPick).Rows.Count)
-            Assert.Equal(2, Exec("SELECT row_id FROM t_shipment WHERE item_cd LIKE 'T8%' AND pick_no IS NULL").Rows.Count)
+            Assert.Equal(0, Rows("SELECT pick_no FROM t_picking WHERE pick_no = @p0 UNION ALL SELECT pick_no FROM t_allocate WHERE pick_no = @p0", nPick).Rows.Count)
+            Assert.Equal(2, Rows("SELECT row_id FROM t_shipment WHERE item_cd LIKE 'T8%' AND pick_no IS NULL").Rows.Count)
         End Using
     End Sub
 
@@ -143,14 +131,14 @@ Public Class ReportTests
             TickAll(frm.dgvMain)
             File.Delete(PrinterFile)
             frm.btnAssign.PerformClick()
-            Dim dtPick = Exec("SELECT location, rack_addr, order_qty FROM t_picking WHERE item_cd = 'T8ITEM2' AND order_div = 2")
+            Dim dtPick = Rows("SELECT location, rack_addr, order_qty FROM t_picking WHERE item_cd = 'T8ITEM2' AND order_div = 2")
             Assert.Equal("T8LOC2 T8-S01 8", $"{dtPick.Rows(0)(0)} {dtPick.Rows(0)(1)} {CInt(dtPick.Rows(0)(2))}")
             Assert.Contains($"  ReportTitle=ピッキングリスト　【補充】{vbLf}", File.ReadAllText(PrinterFile))
             Assert.Contains($"  Location=T8LOC2{vbLf}  ItemCD=T8ITEM2{vbLf}  ItemName=T8品目二{vbLf}  Qty=8{vbLf}  Contain=10{vbLf}  box={vbLf}  big={vbLf}  cpt={vbLf}  Bara=8{vbLf}  RackAddr=T8-S01{vbLf}", File.ReadAllText(PrinterFile))
 
             TickAll(frm.dgvMain)
             frm.btnRelease.PerformClick()
-            Assert.Equal(0, Exec("SELECT pick_no FROM t_picking WHERE item_cd = 'T8ITEM2'").Rows.Count)
+            Assert.Equal(0, Rows("SELECT pick_no FROM t_picking WHERE item_cd = 'T8ITEM2'").Rows.Count)
             sQty = ""
             frm.btnEdit.PerformClick()
             Assert.Equal(0, frm.dgvMain.Rows.Count)
@@ -159,7 +147,7 @@ Public Class ReportTests
 
     <Fact>
     Public Sub PrintsTheReceivingListOfTickedArrivals()
-        Exec("INSERT INTO t_arrival (place_cd, order_div, order_qty, plan_date, table_no, line_no, order_no, item_cd, serve_id) VALUES " &
+        Rows("INSERT INTO t_arrival (place_cd, order_div, order_qty, plan_date, table_no, line_no, order_no, item_cd, serve_id) VALUES " &
              "('T8', 1, 31, @p0, 'T8TA', '1', 'T8A1', 'T8ITEM1', 'T8SV'), ('T8', 1, 5, @p0, 'T8TA', '2', 'T8A2', 'T8ITEM2', 'T8SV'), ('T8', 2, 12, @p1, 'T8TA', '1', 'T8A3', 'T8ITEM1', 'T8SV')",
              Today, Today.AddDays(1))
         Using frm As New SMF1100, ans As New DialogAnswerer(DialogResult.Yes), drv = Driver()

@@ -8,13 +8,6 @@ Public Class StockTests
 
     Private ReadOnly invMonth As String = getPreferenceStr("INV_MONTH")
 
-    Private Shared Function Sql(text As String, ParamArray values() As Object) As Object
-        Using db As New clsSqlDbIf(sqlPreference, True), cmd = db.CreatSqlCommand(text)
-            For i = 0 To values.Length - 1 : cmd.Parameters.AddWithValue("@p" & i, values(i)) : Next
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
-
     Private Shared Sub AddIo(item As String, loc As String, div As Integer, qty As Decimal)
         Sql("INSERT INTO t_io (item_cd, location, io_qty, io_div, is_monthly, io_date) VALUES (@p0, @p1, @p2, @p3, 0, GETDATE())", item, loc, qty, div)
     End Sub

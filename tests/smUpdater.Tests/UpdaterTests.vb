@@ -9,21 +9,6 @@ Public Class UpdaterTests
     Private ReadOnly m5 As Date = New Date(Today.Year, Today.Month, 1).AddMonths(-5)
     Private ReadOnly startId As Long = CLng(Sql("SELECT ISNULL(MAX(row_id), 0) FROM l_log"))
 
-    Private Shared Function Sql(text As String, ParamArray values() As Object) As Object
-        Using db As New clsSqlDbIf(sqlPreference, True), cmd = db.CreatSqlCommand(text)
-            For i = 0 To values.Length - 1 : cmd.Parameters.AddWithValue("@p" & i, values(i)) : Next
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
-
-    Private Shared Function Query(text As String, ParamArray values() As Object) As DataTable
-        Query = New DataTable
-        Using db As New clsSqlDbIf(sqlPreference, True), cmd = db.CreatSqlCommand(text)
-            For i = 0 To values.Length - 1 : cmd.Parameters.AddWithValue("@p" & i, values(i)) : Next
-            Query.Load(cmd.ExecuteReader())
-        End Using
-    End Function
-
     Public Sub New()
         setPreferenceInt("UPDATE_CLOSING_DATE", 20)
         setPreferenceInt("UPDATE_SPAN_MONTH", 2)
@@ -71,9 +56,9 @@ Public Class UpdaterTests
 
         RunClose()
 
-        Dim rows = Query("SELECT monthly, item_cd, location, CAST(bgn_qty AS int), CAST(in_qty AS int), CAST(out_qty AS int), CAST(adj_qty AS int), CAST(end_qty AS int) FROM t_io_monthly WHERE item_cd LIKE @p0 ORDER BY monthly, item_cd", tag & "%")
+        Dim dt = Rows("SELECT monthly, item_cd, location, CAST(bgn_qty AS int), CAST(in_qty AS int), CAST(out_qty AS int), CAST(adj_qty AS int), CAST(end_qty AS int) FROM t_io_monthly WHERE item_cd LIKE @p0 ORDER BY monthly, item_cd", tag & "%")
         Assert.Equal({$"{a} {tag}01 TUL1 0 15 5 -1 9", $"{a} {tag}02 TUL2 0 7 0 0 7", $"{b} {tag}01 TUL1 100 5 8 4 101", $"{b} {tag}02 TUL2 7 0 3 0 4"},
-                     rows.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray)))
+                     dt.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray)))
         Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM t_io WHERE item_cd LIKE @p0 AND is_monthly = 0", tag & "%")))
     End Sub
 
