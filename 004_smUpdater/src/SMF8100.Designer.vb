@@ -96,7 +96,7 @@ Partial Class SMF8100
         Me.lblTrgMonth.Font = New System.Drawing.Font("メイリオ", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblTrgMonth.Location = New System.Drawing.Point(156, 65)
         Me.lblTrgMonth.Name = "lblTrgMonth"
-        Me.lblTrgMonth.Size = New System.Drawing.Size(180, 20)
+        Me.lblTrgMonth.Size = New System.Drawing.Size(180, 24)
         Me.lblTrgMonth.TabIndex = 3
         Me.lblTrgMonth.Text = "2015/05"
         Me.lblTrgMonth.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -108,7 +108,7 @@ Partial Class SMF8100
         Me.Label5.Font = New System.Drawing.Font("メイリオ", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Label5.Location = New System.Drawing.Point(45, 65)
         Me.Label5.Name = "Label5"
-        Me.Label5.Size = New System.Drawing.Size(103, 20)
+        Me.Label5.Size = New System.Drawing.Size(103, 24)
         Me.Label5.TabIndex = 2
         Me.Label5.Text = "更新対象月度"
         Me.Label5.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -117,7 +117,7 @@ Partial Class SMF8100
         '
         Me.Label1.Location = New System.Drawing.Point(8, 39)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(313, 19)
+        Me.Label1.Size = New System.Drawing.Size(313, 22)
         Me.Label1.TabIndex = 1
         Me.Label1.Text = "月次更新処理を行います。"
         '
@@ -133,7 +133,7 @@ Partial Class SMF8100
         Me.lblTrgBgn.Font = New System.Drawing.Font("メイリオ", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblTrgBgn.Location = New System.Drawing.Point(156, 115)
         Me.lblTrgBgn.Name = "lblTrgBgn"
-        Me.lblTrgBgn.Size = New System.Drawing.Size(180, 20)
+        Me.lblTrgBgn.Size = New System.Drawing.Size(180, 24)
         Me.lblTrgBgn.TabIndex = 7
         Me.lblTrgBgn.Text = "2015/05/10 10:10:01"
         Me.lblTrgBgn.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -145,7 +145,7 @@ Partial Class SMF8100
         Me.Label4.Font = New System.Drawing.Font("メイリオ", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Label4.Location = New System.Drawing.Point(45, 115)
         Me.Label4.Name = "Label4"
-        Me.Label4.Size = New System.Drawing.Size(103, 20)
+        Me.Label4.Size = New System.Drawing.Size(103, 24)
         Me.Label4.TabIndex = 6
         Me.Label4.Text = "対象期間"
         Me.Label4.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -157,7 +157,7 @@ Partial Class SMF8100
         Me.lblTrgEnd.Font = New System.Drawing.Font("メイリオ", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblTrgEnd.Location = New System.Drawing.Point(156, 140)
         Me.lblTrgEnd.Name = "lblTrgEnd"
-        Me.lblTrgEnd.Size = New System.Drawing.Size(180, 20)
+        Me.lblTrgEnd.Size = New System.Drawing.Size(180, 24)
         Me.lblTrgEnd.TabIndex = 8
         Me.lblTrgEnd.Text = "2015/06"
         Me.lblTrgEnd.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -169,7 +169,7 @@ Partial Class SMF8100
         Me.lblDoneMonth.Font = New System.Drawing.Font("メイリオ", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblDoneMonth.Location = New System.Drawing.Point(156, 90)
         Me.lblDoneMonth.Name = "lblDoneMonth"
-        Me.lblDoneMonth.Size = New System.Drawing.Size(180, 20)
+        Me.lblDoneMonth.Size = New System.Drawing.Size(180, 24)
         Me.lblDoneMonth.TabIndex = 5
         Me.lblDoneMonth.Text = "2015/05"
         Me.lblDoneMonth.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -181,7 +181,7 @@ Partial Class SMF8100
         Me.Label9.Font = New System.Drawing.Font("メイリオ", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Label9.Location = New System.Drawing.Point(45, 90)
         Me.Label9.Name = "Label9"
-        Me.Label9.Size = New System.Drawing.Size(103, 20)
+        Me.Label9.Size = New System.Drawing.Size(103, 24)
         Me.Label9.TabIndex = 4
         Me.Label9.Text = "最終更新月度"
         Me.Label9.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -193,7 +193,7 @@ Partial Class SMF8100
         Me.lblTrgCnt.Font = New System.Drawing.Font("メイリオ", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblTrgCnt.Location = New System.Drawing.Point(156, 164)
         Me.lblTrgCnt.Name = "lblTrgCnt"
-        Me.lblTrgCnt.Size = New System.Drawing.Size(180, 20)
+        Me.lblTrgCnt.Size = New System.Drawing.Size(180, 24)
         Me.lblTrgCnt.TabIndex = 10
         Me.lblTrgCnt.Text = "2015/05"
         Me.lblTrgCnt.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -205,7 +205,7 @@ Partial Class SMF8100
         Me.Label11.Font = New System.Drawing.Font("メイリオ", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Label11.Location = New System.Drawing.Point(45, 164)
         Me.Label11.Name = "Label11"
-        Me.Label11.Size = New System.Drawing.Size(103, 20)
+        Me.Label11.Size = New System.Drawing.Size(103, 24)
         Me.Label11.TabIndex = 9
         Me.Label11.Text = "対象件数"
         Me.Label11.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -215,7 +215,7 @@ Partial Class SMF8100
         Me.lblProgress.ForeColor = System.Drawing.Color.Blue
         Me.lblProgress.Location = New System.Drawing.Point(12, 244)
         Me.lblProgress.Name = "lblProgress"
-        Me.lblProgress.Size = New System.Drawing.Size(360, 19)
+        Me.lblProgress.Size = New System.Drawing.Size(360, 22)
         Me.lblProgress.TabIndex = 15
         Me.lblProgress.Text = "Label2"
         Me.lblProgress.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
@@ -227,7 +227,7 @@ Partial Class SMF8100
         Me.lblDeleteCnt.Font = New System.Drawing.Font("メイリオ", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblDeleteCnt.Location = New System.Drawing.Point(156, 215)
         Me.lblDeleteCnt.Name = "lblDeleteCnt"
-        Me.lblDeleteCnt.Size = New System.Drawing.Size(180, 20)
+        Me.lblDeleteCnt.Size = New System.Drawing.Size(180, 24)
         Me.lblDeleteCnt.TabIndex = 14
         Me.lblDeleteCnt.Text = "2015/06"
         Me.lblDeleteCnt.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -239,7 +239,7 @@ Partial Class SMF8100
         Me.lblDeleteDate.Font = New System.Drawing.Font("メイリオ", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblDeleteDate.Location = New System.Drawing.Point(156, 190)
         Me.lblDeleteDate.Name = "lblDeleteDate"
-        Me.lblDeleteDate.Size = New System.Drawing.Size(180, 20)
+        Me.lblDeleteDate.Size = New System.Drawing.Size(180, 24)
         Me.lblDeleteDate.TabIndex = 12
         Me.lblDeleteDate.Text = "2015/05/10 以前"
         Me.lblDeleteDate.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -251,7 +251,7 @@ Partial Class SMF8100
         Me.Label6.Font = New System.Drawing.Font("メイリオ", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Label6.Location = New System.Drawing.Point(45, 190)
         Me.Label6.Name = "Label6"
-        Me.Label6.Size = New System.Drawing.Size(103, 20)
+        Me.Label6.Size = New System.Drawing.Size(103, 24)
         Me.Label6.TabIndex = 11
         Me.Label6.Text = "削除対象期間"
         Me.Label6.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -263,7 +263,7 @@ Partial Class SMF8100
         Me.Label2.Font = New System.Drawing.Font("メイリオ", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Label2.Location = New System.Drawing.Point(45, 215)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(103, 20)
+        Me.Label2.Size = New System.Drawing.Size(103, 24)
         Me.Label2.TabIndex = 13
         Me.Label2.Text = "削除対象件数"
         Me.Label2.TextAlign = System.Drawing.ContentAlignment.MiddleCenter

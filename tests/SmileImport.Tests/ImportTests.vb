@@ -7,13 +7,14 @@ Public Class ImportTests
 
     Private ReadOnly file As String = IO.Path.Combine(IO.Path.GetTempPath(), "T10import.xlsx")
 
-    ''' <summary>Writes the rows from row 2 of a new workbook, imports it as kind; returns the messages shown.</summary>
+    ''' <summary>Writes the rows from row 2 of a new workbook, imports it as kind; returns the messages shown.
+    ''' SetValue keeps a string as text (Value = would read "T10S1" as a date in the ja-JP culture).</summary>
     Private Function Import(kind As String, ParamArray rows()() As Object) As String
         Using wb As New XLWorkbook
             Dim ws = wb.AddWorksheet("Sheet1")
             ws.Cell(1, 1).Value = "見出し"
             For r = 0 To rows.Length - 1
-                For c = 0 To rows(r).Length - 1 : ws.Cell(r + 2, c + 1).Value = rows(r)(c) : Next
+                For c = 0 To rows(r).Length - 1 : ws.Cell(r + 2, c + 1).SetValue(rows(r)(c)) : Next
             Next
             wb.SaveAs(file)
         End Using
