@@ -49,7 +49,7 @@ Public Class SMF1100
                 .ReadOnly = False
                 .RowTemplate.Height = 25
                 .Columns.Clear()
-                .Columns.Add(New DataGridViewCheckBoxColumn With {.Name = "sel", .HeaderText = "選択", .DataPropertyName = "sel", .TrueValue = 1, .FalseValue = 0, .Width = 45})
+                .Columns.Add(New DataGridViewCheckBoxColumn With {.Name = "sel", .HeaderText = "選択", .DataPropertyName = "sel", .Width = 45})
             End With
             AddGridColumn(dgvMain, "row_id", "行ID", 60, "0")
             AddGridColumn(dgvMain, "plan_date", "入荷予定日", 90, CON_FMT_DATE)
@@ -78,7 +78,7 @@ Public Class SMF1100
         Try
             Cursor.Current = Cursors.WaitCursor
             Using fdc As New clsSqlDbIf(sqlPreference, True)
-                Dim sSql As String = "SELECT  0 AS sel, A.row_id, A.plan_date, UC.code_name AS order_div_name, A.table_no, A.line_no, A.order_no, A.supplier,
+                Dim sSql As String = "SELECT  CAST(0 AS bit) AS sel, A.row_id, A.plan_date, UC.code_name AS order_div_name, A.table_no, A.line_no, A.order_no, A.supplier,
                                               A.item_cd, m_item.item_name, A.order_qty, A.result_qty, A.arr_date, m_serve.serve_name, A.memo
                                       FROM    t_arrival AS A
                                                   LEFT OUTER JOIN m_item ON A.item_cd = m_item.item_cd

@@ -53,7 +53,7 @@ Public Class SMF1300
                 .ReadOnly = False
                 .RowTemplate.Height = 25
                 .Columns.Clear()
-                .Columns.Add(New DataGridViewCheckBoxColumn With {.Name = "sel", .HeaderText = "選択", .DataPropertyName = "sel", .TrueValue = 1, .FalseValue = 0, .Width = 45})
+                .Columns.Add(New DataGridViewCheckBoxColumn With {.Name = "sel", .HeaderText = "選択", .DataPropertyName = "sel", .Width = 45})
             End With
             AddGridColumn(dgvMain, "row_id", "行ID", 60, "0")
             AddGridColumn(dgvMain, "pick_no", "ピックNO", 80, "0")
@@ -103,13 +103,13 @@ Public Class SMF1300
                 Dim sDate As String = If(nMode = SHIPPMENT, "S.plan_date", "S.sup_order_date")
                 Dim sSql As String
                 If nMode = SHIPPMENT Then
-                    sSql = "SELECT  0 AS sel, S.row_id, S.pick_no, S.plan_date, S.table_no, S.line_no, S.order_no, S.item_cd, m_item.item_name,
+                    sSql = "SELECT  CAST(0 AS bit) AS sel, S.row_id, S.pick_no, S.plan_date, S.table_no, S.line_no, S.order_no, S.item_cd, m_item.item_name,
                                     S.order_qty, S.result_qty, S.remain_qty, S.ship_date AS done_date, m_serve.serve_name, S.memo
                             FROM    t_shipment AS S
                                         LEFT OUTER JOIN m_item ON S.item_cd = m_item.item_cd
                                         LEFT OUTER JOIN m_serve ON S.place_cd = m_serve.place_cd AND S.serve_id = m_serve.serve_id"
                 Else
-                    sSql = "SELECT  0 AS sel, S.row_id, S.pick_no, S.sup_order_date AS plan_date, S.item_cd, m_item.item_name, S.rack_addr,
+                    sSql = "SELECT  CAST(0 AS bit) AS sel, S.row_id, S.pick_no, S.sup_order_date AS plan_date, S.item_cd, m_item.item_name, S.rack_addr,
                                     S.order_qty, S.result_qty, S.remain_qty, S.sup_result_date AS done_date
                             FROM    t_supply AS S
                                         LEFT OUTER JOIN m_item ON S.item_cd = m_item.item_cd"

@@ -49,7 +49,7 @@ Public Class SMF2600
             .Columns.Clear()
             ' 選択列のみ入力可
             Dim col As New DataGridViewCheckBoxColumn With {.Name = "sel", .HeaderText = "選択", .DataPropertyName = "sel", .Width = 45,
-                                                             .TrueValue = 1, .FalseValue = 0, .SortMode = DataGridViewColumnSortMode.NotSortable}
+                                                             .SortMode = DataGridViewColumnSortMode.NotSortable}
             col.DefaultCellStyle.BackColor = themeColor.colInput
             .Columns.Add(col)
         End With
@@ -68,7 +68,7 @@ Public Class SMF2600
             Cursor.Current = Cursors.WaitCursor
             Using cIf As New clsSqlDbIf(sqlPreference, True)
                 Using cmd As SqlCommand = cIf.CreatSqlCommand(
-                        "SELECT  0 AS sel, STK.location, STK.item_cnt, STK.now_qty,
+                        "SELECT  CAST(0 AS bit) AS sel, STK.location, STK.item_cnt, STK.now_qty,
                                  CASE WHEN TGT.location IS NULL THEN '' WHEN TGT.decide_date IS NULL THEN '対象設定済' ELSE '棚卸確定済' END AS status
                          FROM    ( SELECT location, COUNT(*) AS item_cnt, SUM(now_qty) AS now_qty FROM dbo.GetStock('','') WHERE now_qty <> 0 GROUP BY location ) AS STK
                                      LEFT OUTER JOIN

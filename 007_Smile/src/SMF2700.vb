@@ -71,6 +71,8 @@ Public Class SMF2700
                 col1.DataPropertyName = "SEL"
                 col1.FalseValue = False
                 .Columns.Add(col1)
+                ' SEL is Boolean in the table too: Mono's check box cell shows only Boolean values.
+                dtMain.Columns.Add("SEL", GetType(Boolean))
                 ' Named as it is looked up: Mono's column lookup by name is case-sensitive.
                 .Columns("SEL").Visible = True
                 .Columns("SEL").ReadOnly = False
@@ -369,7 +371,9 @@ Public Class SMF2700
         ' 調整数と差異を更新
         ' 差異0以外の場合は受払を作成（棚卸調整）
 
-        dgvMain.Update()
+        ' The edit of the row just ticked is ended first, so that Select sees it.
+        dgvMain.EndEdit()
+        Me.BindingContext(dtMain).EndCurrentEdit()
 
         ' The row count in the prompt is the number of selected rows, not the number of locations
         ' that will be confirmed.

@@ -58,3 +58,14 @@ Public Class DialogAnswerer
         tmr.Dispose()
     End Sub
 End Class
+
+Public Module GridInput
+    ''' <summary>Clicks the middle of a grid cell with the left button, in the order Mono raises them (down, click, up).</summary>
+    Public Sub ClickCell(dgv As DataGridView, col As Integer, row As Integer)
+        Dim r = dgv.GetCellDisplayRectangle(col, row, False)
+        Dim e As New MouseEventArgs(MouseButtons.Left, 1, r.X + r.Width \ 2, r.Y + r.Height \ 2, 0)
+        For Each name In {"OnMouseDown", "OnMouseClick", "OnMouseUp"}
+            dgv.GetType.GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {GetType(MouseEventArgs)}, Nothing).Invoke(dgv, {e})
+        Next
+    End Sub
+End Module

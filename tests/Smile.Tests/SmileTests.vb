@@ -184,7 +184,7 @@ Public Class SmileTests
             f.chkUnMatch.Checked = False : f.txtItemCD.Text = ""
             f.btnFillter.PerformClick()
             f.dgvMain.Rows(0).Cells("SEL").Value = 1
-            Assert.Equal("1 1 0", String.Join(" ", f.dgvMain.Rows.Cast(Of DataGridViewRow).Select(Function(r) CInt(r.Cells("SEL").Value))))
+            Assert.Equal("True True False", String.Join(" ", f.dgvMain.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("SEL").Value)))
             f.btnDecide.PerformClick()
         End Using
         Assert.Equal("T7A T7L1 -2 9 T7.01", Joined("SELECT item_cd, location, io_qty, io_div, io_order_no FROM t_io WHERE item_cd LIKE 'T7%'"))

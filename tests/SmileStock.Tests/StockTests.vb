@@ -132,4 +132,24 @@ Public Class StockTests
         Assert.Equal(2, CInt(Sql("SELECT now_qty FROM dbo.GetStock('T9B', 'T9L3')")))
     End Sub
 
+    <Fact>
+    Public Sub StockTake_OnlyLineTickedInGrid_ShowsTickedAndIsConfirmed()
+        setPreferenceStr("INV_MONTH", "2099.10")
+        Sql("INSERT INTO t_inv_target (inv_month, location) VALUES ('2099.10', 'T9L4')")
+        Sql("INSERT INTO t_inv_entry (inv_month, location, item_cd, actual_qty, entry_date) VALUES ('2099.10', 'T9L4', 'T9A', 3, GETDATE())")
+        Using ans As New DialogAnswerer, f As New SMF2700
+            f.Show()
+            f.txtLocation.Text = "T9L4"
+            f.btnFillter.PerformClick()
+            ClickCell(f.dgvMain, 0, 0)
+            ' answered No: the prompt counts the line just ticked, which then holds a Boolean (shown ticked)
+            ans.Answers.Enqueue(DialogResult.No)
+            f.btnDecide.PerformClick()
+            Assert.Contains("1行の棚卸を確定します", ans.AllText)
+            Assert.Equal(True, f.dgvMain.Rows(0).Cells("SEL").Value)
+            f.btnDecide.PerformClick()
+        End Using
+        Assert.Equal(3, CInt(Sql("SELECT io_qty FROM t_io WHERE item_cd = 'T9A' AND location = 'T9L4' AND io_div = 9")))
+    End Sub
+
 End Class
