@@ -1,6 +1,7 @@
 // Stand-in for SQL Server: the one place where T-SQL that PostgreSQL lacks is bridged, as a text rewrite of
 // each batch: TOP n / TOP(n) at the start of a statement (-> LIMIT n), GETDATE(), ISNULL, and LIKE (the [%] [_]
-// [[] [^] escapes, integer columns, and SQL Server's case-insensitive default collation). Nothing else.
+// [[] [^] escapes, integer columns, and SQL Server's case-insensitive default collation; after a name or a
+// parenthesized expression). Nothing else.
 using System.Text.RegularExpressions;
 
 static class Bridge
@@ -16,7 +17,7 @@ static class Bridge
         string s = Hidden.Replace(batch, m => { held.Add(m.Value); return $"\x01{held.Count - 1}\x02"; });
         s = Regex.Replace(s, @"\bGETDATE\s*\(\s*\)", "statement_timestamp()::timestamp(3)", I);
         s = Regex.Replace(s, @"\bISNULL\s*\(", "COALESCE(", I);
-        s = Regex.Replace(s, @"(?<![@\w.])([\w.]+)(\s+NOT)?\s+LIKE\s+(?:\x01(\d+)\x02|(@\w+))?", m =>
+        s = Regex.Replace(s, @"(?<![@\w.])([\w.]+|\((?>[^()]+|\((?<d>)|\)(?<-d>))*(?(d)(?!))\))(\s+NOT)?\s+LIKE\s+(?:\x01(\d+)\x02|(@\w+))?", m =>
         {
             if (m.Groups[3].Success)
             {

@@ -171,6 +171,18 @@ Public Class SmileTests
     End Sub
 
     <Fact>
+    Public Sub SMF2200_ItemNameFilterIgnoresLetterCaseAndTakesATypedPercentLiterally()
+        Sql("INSERT INTO m_item (item_cd, item_name) VALUES ('T7C', 'T7 Beta 5% gear'), ('T7D', 'T7 Beta 50 gear')")
+        Sql("INSERT INTO t_io_monthly (monthly, item_cd, location, bgn_qty, in_qty, out_qty, end_qty) VALUES (202401, 'T7C', 'T7L1', 0, 1, 0, 1), (202401, 'T7D', 'T7L1', 0, 2, 0, 2)")
+        Using ans As New DialogAnswerer, f As New SMF2200("T7")
+            f.Show()
+            f.txtItemName.Text = "beta 5%"
+            f.btnFillter.PerformClick()
+            Assert.Equal("T7C", GridText(f.dgvMain, "item_cd"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SMF2700_ListsFiltersTicksByLocationAndPostsActualLessEstimateAsAdjustment()
         setPreferenceStr("INV_MONTH", "T7.01")
         Sql("INSERT INTO t_inv_target (inv_month, location) VALUES ('T7.01', 'T7L1'), ('T7.01', 'T7L2')")
