@@ -112,7 +112,12 @@ Public Class SMF3300
 
                 Sql = "SELECT * FROM m_user ORDER BY user_id"
                 Call db.GetDataAll(dtTbl, Sql)
-                Me.dgvMain.DataSource = dtTbl
+                ' The grid is filled, not bound: under Mono a row typed into the new row of a grid bound
+                ' to a DataTable is thrown away with an exception. btnSave_Click copies the grid back.
+                For Each dr As DataRow In dtTbl.Rows
+                    Me.dgvMain.Rows.Add(Me.dgvMain.Columns.Cast(Of DataGridViewColumn).Select(Function(c) dr(c.DataPropertyName)).ToArray)
+                Next
+                Me.dgvMain.RefreshEdit()    ' the first cell's editor (EditOnEnter) opened before it was filled
 
                 Me.dgvMain.AllowUserToAddRows = True
                 Me.dgvMain.AllowUserToDeleteRows = True
@@ -132,6 +137,15 @@ Public Class SMF3300
 
     '●保存ボタンクリック
     Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
+        dtTbl.Clear()
+        For Each row As DataGridViewRow In dgvMain.Rows
+            If row.IsNewRow Then Continue For
+            Dim dr As DataRow = dtTbl.NewRow
+            For Each c As DataGridViewCell In row.Cells
+                dr(c.OwningColumn.DataPropertyName) = If(c.Value & "" = "", DBNull.Value, c.Value)
+            Next
+            dtTbl.Rows.Add(dr)
+        Next
         Call DataSave()
     End Sub
 

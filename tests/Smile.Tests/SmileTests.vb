@@ -223,15 +223,19 @@ Public Class SmileTests
     End Sub
 
     <Fact>
-    Public Sub SMF3300_SavesTheUserGrid()
+    Public Sub SMF3300_SavesAUserTypedIntoTheGridsNewRow()
+        Sql("INSERT INTO m_user (user_id, user_name) VALUES ('T7U1', 'T7一'), ('T7U2', 'T7二')")
         Dim before = CInt(Sql("SELECT COUNT(*) FROM m_user"))
         Using ans As New DialogAnswerer, f As New SMF3300
             f.Show()
-            CType(f.dgvMain.DataSource, DataTable).Rows.Add("T7U1", "T7課", "T7利用者", DBNull.Value, "pw", DBNull.Value)
+            ClickCell(f.dgvMain, 0, f.dgvMain.NewRowIndex)
+            f.dgvMain.BeginEdit(True)  ' as the first keystroke does
+            f.dgvMain.EditingControl.Text = "T7U3"
+            f.btnSave.Select()  ' focus leaves the grid, as a click on 保存 makes it
             f.btnSave.PerformClick()
             Assert.Contains("保存しました", ans.AllText)
         End Using
-        Assert.Equal($"{before + 1} T7利用者 2 pw", Joined("SELECT (SELECT COUNT(*) FROM m_user), user_name, user_level, password FROM m_user WHERE user_id = 'T7U1'"))
+        Assert.Equal($"{before + 1} 2", Joined("SELECT (SELECT COUNT(*) FROM m_user), user_level FROM m_user WHERE user_id = 'T7U3'"))
         Assert.Equal("6|8|7", Joined("SELECT log_div FROM l_log WHERE prog_id = 'SMF3300' AND user_name = 'T7USER' ORDER BY row_id"))  ' opened, saved, closed
     End Sub
 
@@ -241,7 +245,7 @@ Public Class SmileTests
         Dim before = Joined("SELECT user_id, user_name FROM m_user ORDER BY user_id")
         Using ans As New DialogAnswerer, f As New SMF3300
             f.Show()
-            CType(f.dgvMain.DataSource, DataTable).Rows.Add("T7U1", DBNull.Value, "T7新")
+            f.dgvMain.Rows.Add("T7U1", Nothing, "T7新")
             f.btnSave.PerformClick()
             Assert.Contains("user_id が重複しています", ans.AllText)
         End Using
