@@ -1,5 +1,5 @@
 ''' <summary>
-''' Smile's start: the login (SMF0000) against m_user and the menu (SMF1000) with every button.
+''' Smile's start: the login (SMF0000) against m_user, the caption of a message box's button, and the menu (SMF1000) with every button.
 ''' </summary>
 Public Class MenuTests
 
@@ -19,6 +19,20 @@ Public Class MenuTests
             Assert.Equal(DialogResult.OK, frm.DialogResult)
             Assert.Equal("admin", LoginInfo.gsUserID)
             Assert.Equal(gsMyTermID, LoginInfo.gsTermID)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MessageBoxButton_ShowsItsCaption()
+        ' Mono's message boxes (the login refusal's OK among them) draw their buttons 75 x 23 px in the default font.
+        Using btn As New Button With {.Text = "OK", .Size = New Size(75, 23)}, bmp As New Bitmap(75, 23)
+            btn.DrawToBitmap(bmp, New Rectangle(0, 0, 75, 23))
+            Dim dark As Integer = 0
+            For x = 10 To 64 : For y = 4 To 18
+                Dim c As Color = bmp.GetPixel(x, y)
+                If c.R < 100 AndAlso c.G < 100 AndAlso c.B < 100 Then dark += 1
+            Next : Next
+            Assert.True(dark > 0, "no caption drawn in " & Control.DefaultFont.Name)
         End Using
     End Sub
 
