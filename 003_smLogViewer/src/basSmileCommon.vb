@@ -131,12 +131,13 @@ Module basSmileCommon
 
                     Dim nAllocQty As Decimal = Decimal.Zero
                     ' Take the whole remainder when this location covers it, otherwise all its
-                    ' free quantity, carrying the rest to the next location.
+                    ' free quantity (none when allocated beyond its stock), carrying the rest to the
+                    ' next location.
                     If resTmp.Rows(i)("free_qty") >= nPickQty Then
                         nAllocQty = nPickQty
                         nPickQty = Decimal.Zero
                     Else
-                        nAllocQty = resTmp.Rows(i)("free_qty")
+                        nAllocQty = Math.Max(CDec(resTmp.Rows(i)("free_qty")), Decimal.Zero)
                         nPickQty = nPickQty - nAllocQty
                     End If
 

@@ -57,7 +57,7 @@ Public Class clsCsv
                 parser.TextFieldType = FieldType.Delimited
                 parser.SetDelimiters(Delimited)
                 parser.HasFieldsEnclosedInQuotes = HasFieldsEnclosedInQuotes
-                parser.TrimWhiteSpace = False
+                parser.TrimWhiteSpace = TrimWhiteSpace
 
                 Records.Clear()
                 While Not parser.EndOfData
@@ -69,8 +69,8 @@ Public Class clsCsv
                 End While
             End Using
         Catch ex As Exception
-            ' Only the message is passed on; the original exception type and stack trace are lost.
-            Throw New Exception(ex.Message)
+            ' The message is passed on, with the original exception as its inner exception.
+            Throw New Exception(ex.Message, ex)
         End Try
     End Function
 End Class

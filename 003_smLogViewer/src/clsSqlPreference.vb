@@ -61,7 +61,8 @@ Public Class clsSqlPreference
             sList.Item("User ID") = UserID
             sList.Item("Password") = Password
         End If
-        sList.Item("Connection Timeout") = nCnnTimeout
+        ' The file's ConnectionTimeout; the argument when it sets none.
+        sList.Item("Connection Timeout") = If(ConnectionTimeout > 0, ConnectionTimeout, nCnnTimeout)
         SqlConnectionString = sList.ConnectionString
 
         ' Environment.Exit ends the whole process with exit code 0.

@@ -4,7 +4,7 @@ Public Class SMF1000
         '機能      : ロード処理
         '返り値    : なし
         '***************************************************************************
-        lblVer.Text = My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & My.Application.Info.Version.Revision
+        lblVer.Text = My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "." & My.Application.Info.Version.Revision
 
         ' Fills the login, terminal and home site labels from LoginInfo and gsMyPlaceCd, replacing
         ' the placeholder texts set in the designer.

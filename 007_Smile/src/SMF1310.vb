@@ -98,10 +98,11 @@ Public Class SMF1310
             MessageShow(LogDiv.MsgInformation, "データを削除しました。", Me.Text, MessageBoxButtons.OK, Nothing, "")
         Catch ex As Exception
             MessageShow(LogDiv.MsgError, ex.Message, Me.Text, MessageBoxButtons.OK, Nothing, "")
+            Exit Sub
         Finally
             Cursor.Current = Cursors.Default
         End Try
-        ' Setting DialogResult closes a dialog shown with ShowDialog.
+        ' Setting DialogResult closes a dialog shown with ShowDialog; after an error it stays open.
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
     End Sub
 
@@ -161,6 +162,7 @@ Public Class SMF1310
             End Using
         Catch ex As Exception
             MessageShow(LogDiv.MsgError, ex.Message, Me.Text, MessageBoxButtons.OK, Nothing, "")
+            Exit Sub
         Finally
             Cursor.Current = Cursors.Default
         End Try

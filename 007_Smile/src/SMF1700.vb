@@ -118,7 +118,7 @@ Public Class SMF1700
             bNew = True
         End If
 
-        ' Also used to open Explorer at completion.
+        ' The worker writes here; also used to open Explorer at completion.
         sTargetFolder = txtOutputFolder.Text
 
         If IO.Directory.Exists(sTargetFolder) = False Then
@@ -168,7 +168,7 @@ Public Class SMF1700
 
         ' When no file was saved, the folder is not stored and no dialog appears.
         If sOutputFileName <> "" Then
-            setPreferenceStr("RESULT_EXPORT_FOLDER", txtOutputFolder.Text, Nothing)
+            setPreferenceStr("RESULT_EXPORT_FOLDER", sTargetFolder, Nothing)
             If MessageShow(LogDiv.MsgQuestion, "実績を出力しました。" + vbCrLf + sOutputFileName + vbCrLf + "出力したフォルダをエクスプローラーで開きますか？", Me.Text, MessageBoxButtons.YesNo, Nothing, "") = DialogResult.Yes Then
                 OpneFolderExplorer(sTargetFolder)
             End If
@@ -266,8 +266,9 @@ Public Class SMF1700
                         If sPrevKey <> dtResult.Rows(nCount)("place_cd") & dtResult.Rows(nCount)("order_div") & "" Then
                             ' The name is ArrResult_, then place, order and the save time to the
                             ' second.
-                            sFileName = IO.Path.Combine(txtOutputFolder.Text, String.Format("ArrResult_{0}_{1}_{2}.xlsx", sPrevPlace, sPrevOrder, Now.ToString("yyMMdd-HHmmss")))
+                            sFileName = IO.Path.Combine(sTargetFolder, String.Format("ArrResult_{0}_{1}_{2}.xlsx", sPrevPlace, sPrevOrder, Now.ToString("yyMMdd-HHmmss")))
                             xlWorkbook.SaveAs(sFileName)
+                            xlWorkbook.Dispose()
                             sOutputFileName += IO.Path.GetFileName(sFileName) + vbCrLf
 
                             nCurLine = 0
@@ -316,8 +317,9 @@ Public Class SMF1700
                     Next
 
                     ' The last group is always still open when the loop ends, so it is saved here.
-                    sFileName = IO.Path.Combine(txtOutputFolder.Text, String.Format("ArrResult_{0}_{1}_{2}.xlsx", sPrevPlace, sPrevOrder, Now.ToString("yyMMdd-HHmmss")))
+                    sFileName = IO.Path.Combine(sTargetFolder, String.Format("ArrResult_{0}_{1}_{2}.xlsx", sPrevPlace, sPrevOrder, Now.ToString("yyMMdd-HHmmss")))
                     xlWorkbook.SaveAs(sFileName)
+                    xlWorkbook.Dispose()
                     sOutputFileName += IO.Path.GetFileName(sFileName) + vbCrLf
 
 
@@ -326,15 +328,14 @@ Public Class SMF1700
                                  "件数:" & dtResult.Rows.Count & " " +
                                  "SQL:" + sSQL, Me.Text, cnDB)
 
-                        ' This uses the same conditions as the unexported SELECT; the IN stands for
-                        ' its join to m_item, so rows never written are not marked.
+                        ' Only the rows selected and written above are marked, each by its row_id.
                         sSQL = String.Format("UPDATE t_arrival SET result_output_date=GETDATE(), result_output_user={0},
                                               update_date=GETDATE(), update_user={1}
-                                          WHERE result_output_date IS NULL AND arr_date IS NOT NULL AND item_cd IN (SELECT item_cd FROM m_item)",
+                                          WHERE result_output_date IS NULL AND arr_date IS NOT NULL AND row_id = @row_id",
                                              cnDB.sqlStrEsc(LoginInfo.gsUserName),
                                              cnDB.sqlStrEsc(LoginInfo.gsUserName))
 
-                        cnDB.ExecuteSql(sSQL, -1)
+                        MarkWrittenRows(cnDB, sSQL, dtResult)
                     Else
 
                         writeLog(LogDiv.FileExport, "入庫実績を再出力しました。" + vbCrLf +
@@ -364,6 +365,18 @@ Public Class SMF1700
         End If
 
     End Function
+
+    ''' <summary>
+    ''' Runs the marking UPDATE once for each row written, with that row's row_id as @row_id.
+    ''' </summary>
+    Private Sub MarkWrittenRows(cnDB As clsSqlDbIf, sSQL As String, dtResult As DataTable)
+        For Each dr As DataRow In dtResult.Rows
+            Using cmd = cnDB.CreatSqlCommand(sSQL)
+                cmd.Parameters.AddWithValue("@row_id", dr("row_id"))
+                cmd.ExecuteNonQuery()
+            End Using
+        Next
+    End Sub
 
     ''' <summary>
     ''' Works the same way as MakeArrivalResultFile, but uses t_shipment, ship_date, the shipment
@@ -433,8 +446,9 @@ Public Class SMF1700
                         bgWorker.ReportProgress(0)
 
                         If sPrevKey <> dtResult.Rows(nCount)("place_cd") & dtResult.Rows(nCount)("order_div") & "" Then
-                            sFileName = IO.Path.Combine(txtOutputFolder.Text, String.Format("ShipResult_{0}_{1}_{2}.xlsx", sPrevPlace, sPrevOrder, Now.ToString("yyMMdd-HHmmss")))
+                            sFileName = IO.Path.Combine(sTargetFolder, String.Format("ShipResult_{0}_{1}_{2}.xlsx", sPrevPlace, sPrevOrder, Now.ToString("yyMMdd-HHmmss")))
                             xlWorkbook.SaveAs(sFileName)
+                            xlWorkbook.Dispose()
                             sOutputFileName += IO.Path.GetFileName(sFileName) + vbCrLf
 
                             nCurLine = 0
@@ -476,8 +490,9 @@ Public Class SMF1700
 
                     Next
 
-                    sFileName = IO.Path.Combine(txtOutputFolder.Text, String.Format("ShipResult_{0}_{1}_{2}.xlsx", sPrevPlace, sPrevOrder, Now.ToString("yyMMdd-HHmmss")))
+                    sFileName = IO.Path.Combine(sTargetFolder, String.Format("ShipResult_{0}_{1}_{2}.xlsx", sPrevPlace, sPrevOrder, Now.ToString("yyMMdd-HHmmss")))
                     xlWorkbook.SaveAs(sFileName)
+                    xlWorkbook.Dispose()
                     sOutputFileName += IO.Path.GetFileName(sFileName) + vbCrLf
 
 
@@ -488,11 +503,11 @@ Public Class SMF1700
 
                         sSQL = String.Format("UPDATE t_shipment SET result_output_date=GETDATE(), result_output_user={0},
                                                update_date=GETDATE(), update_user={1}
-                                           WHERE result_output_date IS NULL AND ship_date IS NOT NULL AND item_cd IN (SELECT item_cd FROM m_item)",
+                                           WHERE result_output_date IS NULL AND ship_date IS NOT NULL AND row_id = @row_id",
                                              cnDB.sqlStrEsc(LoginInfo.gsUserName),
                                              cnDB.sqlStrEsc(LoginInfo.gsUserName))
 
-                        cnDB.ExecuteSql(sSQL, -1)
+                        MarkWrittenRows(cnDB, sSQL, dtResult)
                     Else
 
                         writeLog(LogDiv.FileExport, "出庫実績を再出力しました。" + vbCrLf +

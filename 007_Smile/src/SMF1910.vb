@@ -78,9 +78,11 @@ Public Class SMF1910
                 End If
 
             Case opt03.Checked
-                Call UndoPickNo()
-
-                Me.DialogResult = DialogResult.OK
+                If UndoPickNo() = True Then
+                    Me.DialogResult = DialogResult.OK
+                Else
+                    Me.DialogResult = DialogResult.Cancel
+                End If
         End Select
     End Sub
 
@@ -171,7 +173,7 @@ Public Class SMF1910
         Return bRtn
     End Function
 
-    Private Sub UndoPickNo()
+    Private Function UndoPickNo() As Boolean
         Dim strSQL As String = ""
         Dim db As New clsSqlDbIf(sqlPreference, False)
         Dim strLogText As String = ""  ' ログ表示用
@@ -202,6 +204,7 @@ Public Class SMF1910
             ' The commit waits until the user closes the message box, and the transaction stays
             ' open until then.
             db.CommitTransaction()
+            UndoPickNo = True
         Catch ex As Exception
             db.RollbackTransaction()
 
@@ -211,5 +214,5 @@ Public Class SMF1910
 
             Cursor.Current = Cursors.Default
         End Try
-    End Sub
+    End Function
 End Class

@@ -70,7 +70,7 @@ Public Class SMF2800
     ''' <summary>
     ''' レコード登録
     ''' </summary>
-    Private Sub DataRegest()
+    Private Function DataRegest() As Boolean
         Dim sqlCls As clsSqlDbIf
 
         'iniファイルに書き込み
@@ -119,13 +119,13 @@ Public Class SMF2800
             Call MessageShow(LogDiv.MsgError, ex.Message, Me.Name, MessageBoxButtons.OK, Nothing, "")
             ' The ini file is already written at this point, so a database failure leaves the new
             ' ini values in place while ARR_LOCA and SHIP_LOCA keep their old database values.
-            Exit Sub
+            Exit Function
         Finally
             sqlCls.Disconnect()
 
         End Try
-
-    End Sub
+        Return True
+    End Function
 
     ''' <summary>
     ''' [保存]ボタンクリック
@@ -153,9 +153,8 @@ Public Class SMF2800
 
         End If
 
-        ' DataRegest shows its own database error and returns normally, so the saved message and
-        ' close below still run.
-        DataRegest()
+        ' DataRegest shows its own database error and returns False; the screen then stays open.
+        If Not DataRegest() Then Exit Sub
 
         'システム情報保存確認メッセージ
         MessageShow(LogDiv.MsgInformation, "システム設定を保存しました。", Me.Name, MessageBoxButtons.OK, Nothing, "")

@@ -228,12 +228,21 @@ Public Class SMF3300
 
                 Dim txt As DataGridViewTextBoxEditingControl = CType(e.Control, DataGridViewTextBoxEditingControl)
                 RemoveHandler txt.KeyPress, AddressOf dataGridViewTextBox_KeyPress
+                txt.PasswordChar = If(.CurrentCell.OwningColumn.Name = "パスワード", "*"c, Nothing)
                 If .CurrentCell.OwningColumn.Name = "権限" Then
                     AddHandler txt.KeyPress, AddressOf dataGridViewTextBox_KeyPress
                 End If
 
             End If
         End With
+    End Sub
+
+    '●パスワードは伏せ字で表示する
+    Private Sub dgvMain_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs) Handles dgvMain.CellFormatting
+        If e.ColumnIndex >= 0 AndAlso dgvMain.Columns(e.ColumnIndex).Name = "パスワード" AndAlso e.Value & "" <> "" Then
+            e.Value = New String("*"c, CStr(e.Value).Length)
+            e.FormattingApplied = True
+        End If
     End Sub
 
     '●数字 (0～9)、およびバックスペース キー以外が押されたときにキー入力イベントを取り消す

@@ -46,7 +46,7 @@ Public Class clsCsv
                 '項目がすべて""でくくられている場合
                 parser.HasFieldsEnclosedInQuotes = HasFieldsEnclosedInQuotes
                 '空白文字を削除する場合
-                parser.TrimWhiteSpace = False
+                parser.TrimWhiteSpace = TrimWhiteSpace
 
                 ' Only the last file read is kept, so the returned count equals Records.Count.
                 Records.Clear()
@@ -59,8 +59,8 @@ Public Class clsCsv
                 Loop
             End Using
         Catch ex As Exception
-            ' Any parse or I/O error is rethrown as a plain Exception carrying only the message.
-            Throw New Exception(ex.Message)
+            ' Any parse or I/O error is rethrown as a plain Exception with the original inside.
+            Throw New Exception(ex.Message, ex)
         End Try
 
         Return RecordCount

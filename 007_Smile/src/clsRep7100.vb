@@ -54,6 +54,7 @@ Public Class clsRep7100
         Dim Dlg As New frmJvSelect
 
         If (Dlg.ShowDialog = Windows.Forms.DialogResult.Cancel) Then
+            Dlg.Dispose()
             Return False
         End If
         sSelectPrinter = Dlg.sSelectPrinter
@@ -66,8 +67,8 @@ Public Class clsRep7100
 
     ''' <summary>
     ''' _nMode 1 prints the shipping list and 2 the restocking list. Returns False if the printer
-    ''' dialog is cancelled, if the first report pass fails (including when there are no rows), or
-    ''' if the preview is not closed with OK.
+    ''' dialog is cancelled, if a report pass fails (including when there are no rows), or if the
+    ''' preview is not closed with OK.
     ''' </summary>
     Public Function PrintReport(ByVal pSelID As String, ByVal _nMode As Integer) As Boolean
 
@@ -107,12 +108,16 @@ Public Class clsRep7100
             frmPre.PrinterName = sSelectPrinter
             ' Closing the preview without OK makes PrintReport return False.
             If (frmPre.ShowDialog <> Windows.Forms.DialogResult.OK) Then
+                frmPre.Dispose()
                 Return False
             End If
+            frmPre.Dispose()
 
         Else
             ' 印刷(直接印刷)
-            MakeReport(sSelID)
+            If Not MakeReport(sSelID) Then
+                Return False
+            End If
 
             ' nMaxPage here was set by the counting pass.
             Dim sMSG As String = String.Format("ピッキングリストを {0}枚 印刷しました。", nMaxPage)
@@ -194,7 +199,9 @@ Public Class clsRep7100
             End If
 
             '初期化
-            InitializeReport(bPreviewFlag)
+            If Not InitializeReport(bPreviewFlag) Then
+                Return False
+            End If
 
             nPage = 0
             ' Integer.MaxValue means no page has started yet. It forces a header on the first row
@@ -335,7 +342,9 @@ Public Class clsRep7100
             DrawReportFooter()
 
             'クリーンアップ
-            Call FinalizeReport()
+            If Not FinalizeReport() Then
+                Return False
+            End If
 
         Catch ex As Exception
             Dim sMSG As String = String.Format("ピッキングリスト作成中にエラーが発生しました。MSG:{0} LASTERR:{1} SQL:{2}", ex.Message, cSS.LastErrorMessage, sSQL)
@@ -344,6 +353,8 @@ Public Class clsRep7100
             Else
                 writeLog(LogDiv.PrintProc, sMSG, PG_TITLE, Nothing)
             End If
+            ' A report object left open by the failure is closed.
+            If pID > 0 Then nRet = jvrvbnetdll.jvClose(pID) : pID = 0
             Return False
         Finally
             ' Runs on every exit from the Try block, including the early return when there are no
@@ -489,6 +500,8 @@ Public Class clsRep7100
         nRet = jvrvbnetdll.jvEndDoc(pID)
         If nRet <> 0 Then
             MessageBox.Show("jvEndDoc Error " & nRet, My.Application.Info.Title, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            jvrvbnetdll.jvClose(pID)
+            pID = 0
             Return False
         End If
 
@@ -499,7 +512,6 @@ Public Class clsRep7100
             Return False
         End If
 
-        ' pID is cleared only when both EndDoc and Close succeed.
         pID = 0
         Return True
 

@@ -81,6 +81,7 @@ Public Class clsRep7200
 
         'プリンタ選択画面を開きます
         If frmSelPrinter.ShowDialog() = System.Windows.Forms.DialogResult.Cancel Then
+            frmSelPrinter.Dispose()
             Return False
         End If
 
@@ -125,15 +126,19 @@ Public Class clsRep7200
             frmPrintPreview.PrinterName = sSelectPrinter
 
             If frmPrintPreview.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then
+                frmPrintPreview.Dispose()
                 Exit Function
             End If
+            frmPrintPreview.Dispose()
             PrintReport = True
 
             Exit Function
 
         Else
             '印刷する場合
-            MakeReport(sSelID)
+            If Not MakeReport(sSelID) Then
+                Exit Function
+            End If
 
             ' nMaxPage holds the page count from the pass that just printed.
             Dim msgLog As String = String.Format("入庫リストを {0}枚 印刷しました。", nMaxPage)
@@ -212,7 +217,9 @@ Public Class clsRep7200
             End If
 
             'レポート定義体を初期化
-            InitializeReport(bPreviewFlag)
+            If Not InitializeReport(bPreviewFlag) Then
+                Return False
+            End If
 
             nPage = 0
             ' Reset on every pass so the first row always opens a page without drawing a footer.
@@ -233,8 +240,8 @@ Public Class clsRep7200
                 ' so the date format does not matter. A change in either part starts a new page.
                 Dim sPrintKey As String = dtPlanDate & nOrderDiv
 
-                '改ページ
-                If sBasePrintKey <> sPrintKey Then
+                '改ページ（ブレークキーが変わるか、明細とフッターがページに収まらない場合）
+                If sBasePrintKey <> sPrintKey OrElse nHeightCurrentTop + nHeightDetail + nHeightFooter > nHeightPageMax Then
 
                     '2件目以降はフッター処理を行う
                     If nLineNo <> Integer.MaxValue Then
@@ -348,7 +355,9 @@ Public Class clsRep7200
             DrawReportFooter()
 
             'レポート定義体をファイナライズ
-            FinalizeReport()
+            If Not FinalizeReport() Then
+                Return False
+            End If
 
         Catch Exce As Exception
             ' The text includes the last DB error and the SQL statement, so the failing id list
@@ -361,6 +370,8 @@ Public Class clsRep7200
             Else
                 writeLog(LogDiv.PrintProc, msgLog, PG_TITLE, Nothing)
             End If
+            ' A report object left open by the failure is closed.
+            If pID > 0 Then nRet = jvrvbnetdll.jvClose(CInt(pID)) : pID = 0
             Return False
         Finally
             'DB切断
@@ -522,10 +533,12 @@ Public Class clsRep7200
 
         FinalizeReport = False
 
-        ' jvEndDoc must succeed before jvClose. On failure, pID stays set.
+        ' When jvEndDoc fails, the report object is still closed.
         nRet = jvrvbnetdll.jvEndDoc(CInt(pID))
         If nRet <> 0 Then
             MessageBox.Show("jvEndDoc Error " & CStr(nRet), My.Application.Info.Title, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            jvrvbnetdll.jvClose(CInt(pID))
+            pID = 0
             FinalizeReport = False
 
             Exit Function

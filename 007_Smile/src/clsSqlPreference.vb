@@ -64,8 +64,8 @@ Public Class clsSqlPreference
             oCon.Item("User ID") = UserID
             oCon.Item("Password") = Password
         End If
-        '接続タイムアウトの設定
-        oCon.Item("Connection Timeout") = nCnnTimeout
+        '接続タイムアウトの設定（INIになければ引数）
+        oCon.Item("Connection Timeout") = If(ConnectionTimeout > 0, ConnectionTimeout, nCnnTimeout)
 
         SqlConnectionString = oCon.ConnectionString
 

@@ -212,7 +212,15 @@ Public Class SmileTests
                 f.Show()
                 Assert.Equal(prefs("ARR_LOCA"), f.txtArrLoca.Text)
                 f.mcbMyPlace.Text = "T7" : f.txtArrLoca.Text = "T7ARR2" : f.txtShipLoca.Text = "T7SHIP2" : f.txtTermID.Text = "T7T2"
+                ' A database that cannot be reached is not reported as saved; the screen stays open.
+                Dim sDbName = f.txtDBName.Text
+                f.txtDBName.Text = "T7nodb"
                 f.btnSave.PerformClick()
+                Assert.DoesNotContain("保存しました", ans.AllText)
+                Assert.True(f.Visible)
+                f.txtDBName.Text = sDbName
+                f.btnSave.PerformClick()
+                Assert.Contains("保存しました", ans.AllText)
             End Using
             Assert.Equal("T7ARR2 T7SHIP2", getPreferenceStr("ARR_LOCA") & " " & getPreferenceStr("SHIP_LOCA"))
             Assert.Equal("T7T2 T7 T7T2 T7ARR2", String.Join(" ", clsIni.sGetIniFile("Setting", "TermID"), clsIni.sGetIniFile("Setting", "MyPlaceCD"), LoginInfo.gsTermID, gsArrivalLoca))
@@ -224,10 +232,13 @@ Public Class SmileTests
 
     <Fact>
     Public Sub SMF3300_SavesAUserTypedIntoTheGridsNewRow()
-        Sql("INSERT INTO m_user (user_id, user_name) VALUES ('T7U1', 'T7一'), ('T7U2', 'T7二')")
+        Sql("INSERT INTO m_user (user_id, user_name, password) VALUES ('T7U1', 'T7一', 'T7pw'), ('T7U2', 'T7二', NULL)")
         Dim before = CInt(Sql("SELECT COUNT(*) FROM m_user"))
         Using ans As New DialogAnswerer, f As New SMF3300
             f.Show()
+            ' Passwords show masked and are kept as they are.
+            Dim pw = f.dgvMain.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(0).Value = "T7U1").Cells("パスワード")
+            Assert.Equal("****", pw.FormattedValue)
             ClickCell(f.dgvMain, 0, f.dgvMain.NewRowIndex)
             f.dgvMain.BeginEdit(True)  ' as the first keystroke does
             f.dgvMain.EditingControl.Text = "T7U3"
@@ -236,6 +247,7 @@ Public Class SmileTests
             Assert.Contains("保存しました", ans.AllText)
         End Using
         Assert.Equal($"{before + 1} 2", Joined("SELECT (SELECT COUNT(*) FROM m_user), user_level FROM m_user WHERE user_id = 'T7U3'"))
+        Assert.Equal("T7pw", Sql("SELECT password FROM m_user WHERE user_id = 'T7U1'"))
         Assert.Equal("6|8|7", Joined("SELECT log_div FROM l_log WHERE prog_id = 'SMF3300' AND user_name = 'T7USER' ORDER BY row_id"))  ' opened, saved, closed
     End Sub
 
@@ -250,6 +262,20 @@ Public Class SmileTests
             Assert.Contains("user_id が重複しています", ans.AllText)
         End Using
         Assert.Equal(before, Joined("SELECT user_id, user_name FROM m_user ORDER BY user_id"))
+    End Sub
+
+    <Fact>
+    Public Sub SMF1310_StaysOpenWithTheInputWhenSavingFails()
+        Sql("INSERT INTO t_supply (item_cd, order_qty, remain_qty) VALUES ('T7B', 5, 5)")
+        Using ans As New DialogAnswerer, f As New SMF1310(CLng(Sql("SELECT row_id FROM t_supply WHERE item_cd = 'T7B'")))
+            f.Show()
+            f.txtOrderQty.Text = "8x"
+            f.btnSave.PerformClick()
+            Assert.DoesNotContain("保存しました", ans.AllText)
+            Assert.NotEqual(DialogResult.OK, f.DialogResult)
+            Assert.Equal("8x", f.txtOrderQty.Text)
+        End Using
+        Assert.Equal("5", Joined("SELECT order_qty FROM t_supply WHERE item_cd = 'T7B'"))
     End Sub
 
     <Fact>
@@ -309,5 +335,15 @@ Public Class SmileTests
         CalcPack(100, 24, 6, 2, box, big, cpt, bara) : Assert.Equal({4, 0, 2, 0}, {box, big, cpt, bara})
         CalcPack(31, 12, 5, 2, box, big, cpt, bara) : Assert.Equal({2, 1, 1, 0}, {box, big, cpt, bara})
         CalcPack(7, 0, 5, 2, box, big, cpt, bara) : Assert.Equal({0, 0, 0, 7}, {box, big, cpt, bara})
+    End Sub
+
+    <Fact>
+    Public Sub ClsCsv_TrimsFieldsUnlessTurnedOff()
+        Dim sFile = Path.Combine(tmp, "trim.csv")
+        File.WriteAllText(sFile, " a , b " & vbCrLf, Text.Encoding.GetEncoding("shift_jis"))
+        Dim csv As New clsCsv
+        csv.ReadCsv(sFile) : Assert.Equal({"a", "b"}, csv.Records(0))
+        csv.SetTrimWhiteSpaceFALSE()
+        csv.ReadCsv(sFile) : Assert.Equal({" a ", " b "}, csv.Records(0))
     End Sub
 End Class

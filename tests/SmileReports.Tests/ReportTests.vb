@@ -58,6 +58,27 @@ Public Class ReportTests
         Return System.Text.RegularExpressions.Regex.Replace(text.Substring(text.IndexOf("--- page 1 ---")), "  PrintDate=.*\n", "")
     End Function
 
+    ' Prints the ticked rows directly, once with the report's form file gone and once with the printer's
+    ' folder gone: each failure is shown, and nothing is reported as printed.
+    Private Sub PrintFails(btnPrint As Button, ans As DialogAnswerer, sJfm As String)
+        bPreview = False
+        Dim nPrinted = ans.Texts.Where(Function(t) t.Contains("印刷しました")).Count
+        Dim sTmpDir = Environment.GetEnvironmentVariable("TMPDIR")
+        File.Move(sJfm, sJfm & ".T8")
+        Try
+            btnPrint.PerformClick()
+            Assert.Contains("フォームファイルのオープンに失敗しました。", ans.AllText)
+            File.Move(sJfm & ".T8", sJfm)
+            Environment.SetEnvironmentVariable("TMPDIR", "/nonexistent-T8")
+            btnPrint.PerformClick()
+            Assert.Contains("jvEndDoc Error -2", ans.AllText)
+        Finally
+            If File.Exists(sJfm & ".T8") Then File.Move(sJfm & ".T8", sJfm)
+            Environment.SetEnvironmentVariable("TMPDIR", sTmpDir)
+        End Try
+        Assert.Equal(nPrinted, ans.Texts.Where(Function(t) t.Contains("印刷しました")).Count)
+    End Sub
+
     <Fact>
     Public Sub PicksShipmentLinesAndPrintsThePickingList()
         Rows("INSERT INTO t_shipment (place_cd, order_div, order_qty, remain_qty, plan_date, table_no, line_no, order_no, item_cd, serve_id, memo) VALUES " &
@@ -95,6 +116,7 @@ Public Class ReportTests
             Assert.Equal(Pages(sText), Pages(sViewerText))
             Assert.Equal(Pages(sText), Pages(File.ReadAllText(PrinterFile)))
             Assert.Equal(sViewerText, File.ReadAllText(Path.Combine(Application.StartupPath, "jfm", "ピッキングリスト.rdf")))
+            PrintFails(frm.btnPrint, ans, Path.Combine(Application.StartupPath, "jfm", "ピッキングリスト.jfm"))
 
             TickAll(frm.dgvMain)
             frm.btnRelease.PerformClick()
@@ -175,6 +197,24 @@ Public Class ReportTests
             frm.btnPrint.PerformClick()
             Assert.Equal(Pages(sText), Pages(sViewerText))
             Assert.Equal(Pages(sText), Pages(File.ReadAllText(PrinterFile)))
+            PrintFails(frm.btnPrint, ans, Path.Combine(Application.StartupPath, "jfm", "入庫リスト.jfm"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ReceivingListGoesOnToANewPageWhenAGroupFillsOne()
+        Rows("INSERT INTO t_arrival (place_cd, order_div, order_qty, plan_date, table_no, line_no, order_no, item_cd, serve_id) VALUES " &
+             String.Join(", ", Enumerable.Range(1, 22).Select(Function(n) $"('T8', 1, 1, @p0, 'T8TA', '{n:00}', 'T8A{n:00}', 'T8ITEM2', 'T8SV')")), Today)
+        Using frm As New SMF1100, ans As New DialogAnswerer(DialogResult.Yes), drv = Driver()
+            frm.Show()
+            frm.txtItemCD.Text = "T8"
+            frm.btnFillter.PerformClick()
+            TickAll(frm.dgvMain)
+            frm.btnPrint.PerformClick()
+            Assert.Contains("入庫リストを 2枚 印刷しました。", ans.AllText)
+            ' A page holds its header, 19 rows and the footer (stand-in heights); the 20th row opens page 2.
+            Dim sText As String = Pages(File.ReadAllText(PrinterFile))
+            Assert.Matches($"OrderNo=T8A19\n(.*\n)*--- page 2 ---\n\[page_header\]\n  ThisPage=  2/  2\n.*\n\[row\]\n(.*\n){{3}}  OrderNo=T8A20\n", sText)
         End Using
     End Sub
 End Class
