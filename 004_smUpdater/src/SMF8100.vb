@@ -146,7 +146,12 @@ Public Class SMF8100
             End Using
 
         Catch ex As Exception
-            MessageShow(LogDiv.MsgError, "月次更新画面の初期化とパラメータセットに失敗しました。" & vbNewLine & ex.Message, Me.Text, MessageBoxButtons.OK, Nothing, "")
+            ' An AUTO run has no one to answer a dialog, so there the error is only logged.
+            If gbAutoStart Then
+                writeLog(LogDiv.Batch, "月次更新画面の初期化とパラメータセットに失敗しました。" & vbNewLine & ex.Message, Me.Text, Nothing)
+            Else
+                MessageShow(LogDiv.MsgError, "月次更新画面の初期化とパラメータセットに失敗しました。" & vbNewLine & ex.Message, Me.Text, MessageBoxButtons.OK, Nothing, "")
+            End If
         End Try
 
     End Sub
@@ -199,6 +204,8 @@ Public Class SMF8100
         Catch ex As Exception
             Dim sMsg As String
             sMsg = "月次更新処理でエラーが発生しました。処理を中止します。" & vbNewLine & ex.Message
+            ' Cancel tells RunWorkerCompleted that the close was aborted, not completed.
+            e.Cancel = True
             If gbAutoStart Then
                 writeLog(LogDiv.Batch, sMsg, Me.Text, Nothing)
             Else
@@ -222,7 +229,7 @@ Public Class SMF8100
         Else
             ' FormInit clears lblProgress, so the completion text must be set after it.
             FormInit()
-            lblProgress.Text = "月次更新が完了しました。"
+            If Not e.Cancelled Then lblProgress.Text = "月次更新が完了しました。"
         End If
     End Sub
 

@@ -118,6 +118,21 @@ namespace Jvrvw100Lib
         /// </summary>
         public void Dispose()
         {
+            // Unadvises the sinks still subscribed and releases the connection point, as the
+            // removal of the last handler does.
+            lock (this)
+            {
+                if (m_ConnectionPoint != null)
+                {
+                    foreach (IJvrvw100CtrlEvents_SinkHelper oSink in m_aEventSinkHelpers)
+                    {
+                        m_ConnectionPoint.Unadvise(oSink.m_dwCookie);
+                    }
+                    Marshal.ReleaseComObject(m_ConnectionPoint);
+                    m_ConnectionPoint = null;
+                    m_aEventSinkHelpers = null;
+                }
+            }
             GC.SuppressFinalize(this);
         }
         #endregion IDispose Implementation

@@ -26,19 +26,28 @@ Public Class UpdaterTests
             tag & item, loc, qty, div, closed, ioDate)
     End Sub
 
-    ''' <summary>Starts SMF8100, presses 月次更新実行 (answering Yes) and waits for the end.</summary>
-    Private Shared Sub RunClose()
+    Private Const Done As String = "月次更新処理を行いますか？" & vbLf & "月次更新が完了しました。"
+
+    ''' <summary>Starts SMF8100 and presses 月次更新実行 (answering Yes), or starts it as an AUTO run, and waits for the end.
+    ''' Returns the message texts and the progress line. A connection given is used from the press, or from the AUTO start.</summary>
+    Private Shared Function RunClose(Optional auto As Boolean = False, Optional connection As String = Nothing) As String
+        Dim saved = sqlPreference.SqlConnectionString
         Using ans As New DialogAnswerer, frm As New SMF8100
-            frm.Show()
-            frm.btnExecute.PerformClick()
-            Dim limit = Now.AddSeconds(60)
-            Do Until frm.lblProgress.Text = "月次更新が完了しました。" OrElse Now > limit
-                Application.DoEvents()
-                Threading.Thread.Sleep(20)
-            Loop
-            Assert.Equal("月次更新処理を行いますか？", ans.AllText)
+            Try
+                If auto Then GetType(SMF8100).GetField("gbAutoStart", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(frm, True) Else frm.Show()
+                sqlPreference.SqlConnectionString = If(connection, saved)
+                If auto Then frm.Show() Else frm.btnExecute.PerformClick()
+                Dim limit = Now.AddSeconds(60)
+                Do Until frm.btnExecute.Enabled OrElse Now > limit
+                    Application.DoEvents()
+                    Threading.Thread.Sleep(20)
+                Loop
+            Finally
+                sqlPreference.SqlConnectionString = saved
+            End Try
+            Return String.Join(vbLf, ans.Texts.Append(frm.lblProgress.Text))
         End Using
-    End Sub
+    End Function
 
     <Fact>
     Public Sub Close_TotalsEachMonthItemAndLocation()
@@ -54,7 +63,7 @@ Public Class UpdaterTests
         AddIo("02", "TUL2", b10, 2, 3)
         Sql("INSERT INTO t_io_monthly (monthly, item_cd, location, bgn_qty, in_qty, out_qty, adj_qty, end_qty) VALUES (@p0, @p1, 'TUL1', 100, 1, 2, 3, 102)", b, tag & "01")
 
-        RunClose()
+        Assert.Equal(Done, RunClose())
 
         Dim dt = Rows("SELECT monthly, item_cd, location, CAST(bgn_qty AS int), CAST(in_qty AS int), CAST(out_qty AS int), CAST(adj_qty AS int), CAST(end_qty AS int) FROM t_io_monthly WHERE item_cd LIKE @p0 ORDER BY monthly, item_cd", tag & "%")
         Assert.Equal({$"{a} {tag}01 TUL1 0 15 5 -1 9", $"{a} {tag}02 TUL2 0 7 0 0 7", $"{b} {tag}01 TUL1 100 5 8 4 101", $"{b} {tag}02 TUL2 7 0 3 0 4"},
@@ -66,8 +75,19 @@ Public Class UpdaterTests
     Public Sub Close_DeletesClosedRowsOlderThanKeepMonths()
         AddIo("03", "TUL1", Today.AddYears(-1), 1, 1, 1)
         AddIo("03", "TUL1", m5, 1, 2, 1)
-        RunClose()
+        Assert.Equal(Done, RunClose())
         Assert.Equal(2, CInt(Sql("SELECT SUM(io_qty) FROM t_io WHERE item_cd = @p0", tag & "03")))
+    End Sub
+
+    ''' <summary>A database error (here a refused login) is shown to the user, who is not told the close completed; an
+    ''' AUTO run, with no one to answer a dialog, shows none and ends.</summary>
+    <Fact>
+    Public Sub DatabaseError_IsShownToTheUserButNotInAnAutoRun()
+        Dim refused = sqlPreference.SqlConnectionString & ";Password=wrong"
+        Dim shown = RunClose(False, refused)
+        Assert.Contains("月次更新処理でエラーが発生しました。", shown)
+        Assert.DoesNotContain("月次更新が完了しました。", shown)
+        Assert.DoesNotContain("月次更新", RunClose(True, refused))
     End Sub
 
     <Fact>
