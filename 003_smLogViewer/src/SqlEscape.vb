@@ -331,9 +331,9 @@ Module SqlEscape
                 Return "null "
             Case Else
                 If IsNumeric(val) = True Then
-                    ' Numeric text is returned exactly as given, unquoted and without a trailing
-                    ' space.
-                    Return val
+                    ' Numeric text is returned as a plain number ("1,000" gives 1000), unquoted and
+                    ' without a trailing space.
+                    Return CDec(val).ToString(System.Globalization.CultureInfo.InvariantCulture)
                 Else
                     Return "null "
                 End If
@@ -350,7 +350,7 @@ Module SqlEscape
                 Return NullValue
             Case Else
                 If IsNumeric(val) = True Then
-                    Return val
+                    Return CDec(val).ToString(System.Globalization.CultureInfo.InvariantCulture)
                 Else
                     Return NullValue
                 End If
@@ -369,7 +369,7 @@ Module SqlEscape
             Case Else
                 ' Text that is not a date becomes null rather than raising an error.
                 If IsDate(val) Then
-                    Return "'" & String.Format(CDate(val), "yyyy/MM/dd HH:mm:ss") & "' "
+                    Return "'" & CDate(val).ToString("yyyy/MM/dd HH:mm:ss") & "' "
                 Else
                     Return "null "
                 End If
@@ -403,6 +403,8 @@ Module SqlEscape
         value = value.Replace("^", "[^]")
 
         Select Case mode
+            Case MatchPattern.FullMatch
+                Return " '" & value & "' "
             Case MatchPattern.ForwardMatch
                 Return " '" & value & "%' "
             Case MatchPattern.CenterMatch
@@ -454,6 +456,8 @@ Module SqlEscape
             ' bool is inserted verbatim and only between terms.
             sReturn &= IIf(sReturn = "", "", " " & bool & " ")
             Select Case mode
+                Case MatchPattern.FullMatch
+                    sReturn &= "( " & field & " LIKE '" & valArray(i) & "' ) "
                 Case MatchPattern.ForwardMatch
                     sReturn &= "( " & field & " LIKE '" & valArray(i) & "%' ) "
                 Case MatchPattern.CenterMatch

@@ -175,8 +175,8 @@ Public Class clsGridSetting
                 'フォームにグリッドが無い
                 If dgvThis Is Nothing Then Exit Sub
                 '設定値作成
+                sStr = ""
                 If dgvThis.ColumnCount > 0 Then
-                    sStr = ""
                     For i As Integer = 0 To dgvThis.ColumnCount - 1
                         sStr = sStr & dgvThis.Columns(i).Width & IIf(dgvThis.ColumnCount - 1 = i, "", ",")
                     Next i
@@ -190,8 +190,8 @@ Public Class clsGridSetting
                 '2つ目のグリッドが無い
                 If dgvThis2 Is Nothing Then Exit Sub
                 '設定値作成
+                sStr = ""
                 If dgvThis2.ColumnCount > 0 Then
-                    sStr = ""
                     For i As Integer = 0 To dgvThis2.ColumnCount - 1
                         sStr = sStr & dgvThis2.Columns(i).Width & IIf(dgvThis2.ColumnCount - 1 = i, "", ",")
                     Next i
@@ -205,8 +205,8 @@ Public Class clsGridSetting
                 '3つ目のグリッドが無い
                 If dgvThis3 Is Nothing Then Exit Sub
                 '設定値作成
+                sStr = ""
                 If dgvThis3.ColumnCount > 0 Then
-                    sStr = ""
                     For i As Integer = 0 To dgvThis3.ColumnCount - 1
                         sStr = sStr & dgvThis3.Columns(i).Width & IIf(dgvThis3.ColumnCount - 1 = i, "", ",")
                     Next i
@@ -225,7 +225,7 @@ Public Class clsGridSetting
     ''' <returns></returns>
     ''' <remarks></remarks>
     Private Function GetSize(ByVal sParameter As String) As String
-        ' Returns the text after "key=" on the first line starting with the key, ignoring case.
+        ' Returns the text after "key=" on the first line starting with "key=", ignoring case.
         ' Returns "" when the file is missing, no line matches or reading fails.
         Dim sStr As String = ""
         Dim sWk As String = ""
@@ -233,10 +233,10 @@ Public Class clsGridSetting
             'サイズファイルが存在しないとき
             If Not File.Exists(FormSizeFile) Then Return (sStr)
             '読込
-            Using sr As New StreamReader(FormSizeFile, System.Text.Encoding.GetEncoding("shift_jis"))
+            Using sr As New StreamReader(FormSizeFile)
                 While sr.Peek() > -1
                     sWk = sr.ReadLine()
-                    If sWk.StartsWith(sParameter, StringComparison.CurrentCultureIgnoreCase) Then
+                    If sWk.StartsWith(sParameter & "=", StringComparison.CurrentCultureIgnoreCase) Then
                         sStr = sWk.Replace(sParameter & "=", "")
                         Exit While
                     End If
@@ -256,7 +256,7 @@ Public Class clsGridSetting
     ''' <returns>リターンコード（エラーコード作成）</returns>
     ''' <remarks></remarks>
     Private Function PutSize(ByVal sParameter As String, ByVal sSizeValue As String) As String
-        ' Rewrites the file through a temporary copy: lines starting with the key are dropped and
+        ' Rewrites the file through a temporary copy: lines starting with "key=" are dropped and
         ' the new entry goes last, so each key keeps one line.
         Dim sStr As String = ""
         Dim sWk As String = ""
@@ -278,7 +278,7 @@ Public Class clsGridSetting
                 '書き込み
                 While sr.Peek() > -1
                     sWk = sr.ReadLine()
-                    If Not sWk.StartsWith(sParameter, StringComparison.CurrentCultureIgnoreCase) Then sw.WriteLine(sWk)
+                    If Not sWk.StartsWith(sParameter & "=", StringComparison.CurrentCultureIgnoreCase) Then sw.WriteLine(sWk)
                 End While
                 sw.WriteLine(sParameter & "=" & sSizeValue)
             End Using

@@ -133,7 +133,7 @@ Public Class clsIniFile
           vbCr & "ＩＮＩファイル：" & sIniFile &
           vbCr & "値の名前［値］：" & sIniEntry & vbTab &
            "［" & sIniValue & "］" & vbCr &
-          vbCr & "エラーコード：" & GetLastError())
+          vbCr & "エラーコード：" & Marshal.GetLastWin32Error())
         End If
     End Sub
 

@@ -207,6 +207,11 @@ Public Class clsSqlDbIf
         Dim LocSqlDataReader As SqlDataReader = Nothing
         Try
             Using command As SqlCommand = New SqlCommand(sSql, cnn, tran)
+                If tot > -1 Then
+                    command.CommandTimeout = tot
+                Else
+                    command.CommandTimeout = CmdTimeout
+                End If
                 LocSqlDataReader = command.ExecuteReader()
             End Using
             LastErrorMessage = ""
@@ -557,7 +562,7 @@ Public Class clsSqlDbIf
         If (val & "") = "" Then
             Return "null "
         ElseIf IsNumeric(val) Then
-            Return val
+            Return CDec(val).ToString(System.Globalization.CultureInfo.InvariantCulture)
         End If
         Return "null "
     End Function
@@ -566,7 +571,7 @@ Public Class clsSqlDbIf
         If (val & "") = "" Then
             Return NullValue
         ElseIf IsNumeric(val) Then
-            Return val
+            Return CDec(val).ToString(System.Globalization.CultureInfo.InvariantCulture)
         End If
         Return NullValue
     End Function
@@ -597,6 +602,8 @@ Public Class clsSqlDbIf
         value = value.Replace("_", "[_]")
         value = value.Replace("^", "[^]")
         Select Case mode
+            Case MatchPattern.FullMatch
+                Return " '" & value & "' "
             Case MatchPattern.ForwardMatch
                 Return " '" & value & "%' "
             Case MatchPattern.CenterMatch
@@ -630,6 +637,8 @@ Public Class clsSqlDbIf
         For i As Integer = 0 To items.Count - 1
             str = str & IIf(str = "", "", " " & bool & " ")
             Select Case mode
+                Case MatchPattern.FullMatch
+                    str = str & "( " & field & " LIKE '" & items(i) & "' ) "
                 Case MatchPattern.ForwardMatch
                     str = str & "( " & field & " LIKE '" & items(i) & "%' ) "
                 Case MatchPattern.CenterMatch

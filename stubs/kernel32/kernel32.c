@@ -9,6 +9,8 @@
  * buffer is filled no further than the copy's own length, padded with spaces rather than ended
  * with a NUL (so the String keeps no NUL and the next call sees its full length); and section,
  * key and value copies are cut to whole characters, so non-ASCII ones do not make Mono throw.
+ * A failed write leaves its Windows error code in errno too, where Mono's Marshal.GetLastWin32Error
+ * reads it after a Declare (SetLastError) call.
  * Files are read as UTF-8 (a BOM is skipped) or, when not valid UTF-8, as Shift_JIS (CP932),
  * and written back in the encoding and line ends they had (CRLF for a new file). Listing sections
  * or keys (a NULL section or key when reading) is not done: the default comes back. */
@@ -182,10 +184,10 @@ int GetPrivateProfileInt(char *sec, char *key, int def, const char *file) {
  * of the file (creating it). Deleting (a NULL key or value) is not done: Mono cannot pass Nothing
  * as a Declare's ByVal String anyway (NullReferenceException). */
 int WritePrivateProfileString(char *sec, char *key, char *val, const char *file) {
-    if (!sec || !key || !val || !file) { last_error = 87; return 0; }
+    if (!sec || !key || !val || !file) { errno = last_error = 87; return 0; }
     size_t n; int sjis;
     char *t = load(file, &n, &sjis);
-    if (!t && errno != ENOENT) return 0;
+    if (!t && errno != ENOENT) { errno = last_error; return 0; }
     if (!t) { t = calloc(1, 1); n = 0; }
     hit h = find(t, n, sec, key);
     const char *nl = !n || strstr(t, "\r\n") ? "\r\n" : "\n", *a, *b;
@@ -206,5 +208,6 @@ int WritePrivateProfileString(char *sec, char *key, char *val, const char *file)
     if (w != out) free(w);
     free(out); free(mid); free(t);
     settle(sec); settle(key); settle(val);
+    errno = last_error;
     return ok;
 }

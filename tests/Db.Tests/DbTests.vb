@@ -57,6 +57,23 @@ Public Class DbTests
     End Sub
 
     <Fact>
+    Public Sub ReaderTakesTheGivenOrConfiguredTimeout()
+        ' A timeout ends the connection, so each case has its own.
+        Using db = Open()
+            Assert.ThrowsAny(Of Exception)(Sub() db.GetExecuteReader("SELECT pg_sleep(3)", 1).Close())
+        End Using
+        Using db = Open()
+            db.CmdTimeout = 1
+            Assert.ThrowsAny(Of Exception)(Sub() db.GetExecuteReader("SELECT pg_sleep(3)").Close())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DateEscapeKeepsTheTime()
+        Assert.Equal("'2026/11/01 00:00:00' ", SqlEscape.sqlDatEsc("2026/11/01"))
+    End Sub
+
+    <Fact>
     Public Sub TakesParameters()
         Using db = Open()
             Dim text = New String("長"c, 5000)
