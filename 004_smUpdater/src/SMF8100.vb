@@ -35,7 +35,7 @@ Public Class SMF8100
         End If
 
         'Form初期化
-        Dim sMsg As String = "月次更新処理 Ver." & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & My.Application.Info.Version.Revision & " が起動しました。" & vbNewLine
+        Dim sMsg As String = "月次更新処理 Ver." & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "." & My.Application.Info.Version.Revision & " が起動しました。" & vbNewLine
         FormInit()
         sMsg = sMsg & String.Format("対象月度：{0} 更新済月度：{1} 対象期間：{2}～{3} 対象件数：{4} 自動実行モード：{5}", lblTrgMonth.Text, lblDoneMonth.Text, lblTrgBgn.Text, lblTrgEnd.Text, lblTrgCnt.Text, gbAutoStart)
         writeLog(LogDiv.Batch, sMsg, Me.Text, Nothing)

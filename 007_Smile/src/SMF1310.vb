@@ -128,10 +128,10 @@ Public Class SMF1310
                     sSql = sSql & ", " & cIf.sqlNumEsc(txtOrderQty.Text)
                     sSql = sSql & ", " & cIf.sqlDatEsc(txtSupOrderDate.Text)
                     sSql = sSql & ", " & cIf.sqlStrEsc(txtSupOrderUser.Text)
-                    ' remain_qty is always recomputed as ordered minus restocked. Val reads the
-                    ' leading number and gives 0 for empty or non-numeric text, so "120" and "45"
-                    ' store 75, and "120" with "" stores 120.
-                    dValue = Val(txtOrderQty.Text) - Val(txtSupQty.Text)
+                    ' remain_qty is always recomputed as ordered minus restocked, from the numbers
+                    ' as they are stored (0 for empty or non-numeric text), so "120" and "45" store
+                    ' 75, "1,000" and "" store 1000.
+                    dValue = Val(cIf.sqlNumEsc(txtOrderQty.Text)) - Val(cIf.sqlNumEsc(txtSupQty.Text))
                     sSql = sSql & ", " & cIf.sqlNumEsc(CStr(dValue))
                     sSql = sSql & ", " & cIf.sqlNumEsc(txtSupQty.Text)
                     sSql = sSql & ", " & cIf.sqlDatEsc(txtSupResultDate.Text)
@@ -147,7 +147,7 @@ Public Class SMF1310
                     sSql = sSql & ",order_qty=" & cIf.sqlStrEsc(txtOrderQty.Text)
                     sSql = sSql & ",sup_order_date=" & cIf.sqlDatEsc(txtSupOrderDate.Text)
                     sSql = sSql & ",sup_order_user=" & cIf.sqlStrEsc(txtSupOrderUser.Text)
-                    dValue = Val(txtOrderQty.Text) - Val(txtSupQty.Text)
+                    dValue = Val(cIf.sqlNumEsc(txtOrderQty.Text)) - Val(cIf.sqlNumEsc(txtSupQty.Text))
                     sSql = sSql & ",remain_qty=" & cIf.sqlStrEsc(CStr(dValue))
                     sSql = sSql & ",result_qty=" & cIf.sqlStrEsc(txtSupQty.Text)
                     sSql = sSql & ",sup_result_date=" & cIf.sqlDatEsc(txtSupResultDate.Text)

@@ -265,8 +265,15 @@ Public Class SmileTests
     End Sub
 
     <Fact>
-    Public Sub SMF1310_StaysOpenWithTheInputWhenSavingFails()
-        Sql("INSERT INTO t_supply (item_cd, order_qty, remain_qty) VALUES ('T7B', 5, 5)")
+    Public Sub SMF1310_SavesANewLineAndStaysOpenWithTheInputWhenSavingFails()
+        Using ans As New DialogAnswerer, f As New SMF1310(0)
+            f.Show()
+            f.txtItemCD.Text = "T7B" : f.txtOrderQty.Text = "1,000"
+            f.btnSave.PerformClick()
+            Assert.Equal(DialogResult.OK, f.DialogResult)
+        End Using
+        Assert.Equal("1000 1000", Joined("SELECT order_qty, remain_qty FROM t_supply WHERE item_cd = 'T7B'"))
+        Sql("UPDATE t_supply SET order_qty = 5 WHERE item_cd = 'T7B'")
         Using ans As New DialogAnswerer, f As New SMF1310(CLng(Sql("SELECT row_id FROM t_supply WHERE item_cd = 'T7B'")))
             f.Show()
             f.txtOrderQty.Text = "8x"
