@@ -60,7 +60,7 @@ Public Class DataGridViewComboBoxEditingControlEx
                 For i As Integer = 0 To row.ItemArray.Count() - 1
                     ' The extra "XX" pads each cell by two characters' width. Every row is
                     ' measured again on each item draw.
-                    Dim ItemSize As Integer = CreateGraphics().MeasureString(row(i) & "XX", e.Font).Width
+                    Dim ItemSize As Integer = e.Graphics.MeasureString(row(i) & "XX", e.Font).Width
                     If _ColumnsMesure(i) < ItemSize Then
                         _ColumnsMesure(i) = ItemSize
                     End If
@@ -71,14 +71,14 @@ Public Class DataGridViewComboBoxEditingControlEx
 
             If Me.Enabled Then
                 If (e.State And DrawItemState.Selected) <> 0 Then
-                    e.Graphics.FillRectangle(New SolidBrush(SystemColors.HotTrack), Bounds)
+                    e.Graphics.FillRectangle(SystemBrushes.HotTrack, Bounds)
                 ElseIf (e.State And DrawItemState.ComboBoxEdit) = DrawItemState.ComboBoxEdit Or e.Index Mod 2 = 1 Then
-                    e.Graphics.FillRectangle(New SolidBrush(SystemColors.Window), Bounds)
+                    e.Graphics.FillRectangle(SystemBrushes.Window, Bounds)
                 Else
-                    e.Graphics.FillRectangle(New SolidBrush(SystemColors.ControlLight), Bounds)
+                    e.Graphics.FillRectangle(SystemBrushes.ControlLight, Bounds)
                 End If
             Else
-                e.Graphics.FillRectangle(New SolidBrush(SystemColors.Control), Bounds)
+                e.Graphics.FillRectangle(SystemBrushes.Control, Bounds)
             End If
 
             Dim Item As DataRowView
@@ -95,17 +95,17 @@ Public Class DataGridViewComboBoxEditingControlEx
                         Dim Text As String = Item.Row(i).ToString()
 
                         If (e.State And DrawItemState.Selected) <> 0 Then
-                            e.Graphics.DrawString(Text, e.Font, New SolidBrush(SystemColors.HighlightText), ColBound)
+                            e.Graphics.DrawString(Text, e.Font, SystemBrushes.HighlightText, ColBound)
                         Else
-                            e.Graphics.DrawString(Text, e.Font, New SolidBrush(SystemColors.ControlText), ColBound)
+                            e.Graphics.DrawString(Text, e.Font, SystemBrushes.ControlText, ColBound)
                         End If
 
-                        e.Graphics.DrawLine(New Pen(SystemColors.ControlDark), Col, e.Bounds.Top, Col, e.Bounds.Bottom)
+                        e.Graphics.DrawLine(SystemPens.ControlDark, Col, e.Bounds.Top, Col, e.Bounds.Bottom)
                     End If
                 Next
 
             Else
-                Dim txtBrush As SolidBrush = New SolidBrush(SystemColors.ControlText)
+                Dim txtBrush As Brush = SystemBrushes.ControlText
 
                 e.Graphics.DrawString("", e.Font, txtBrush, Bounds)
             End If

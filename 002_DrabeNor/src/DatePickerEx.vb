@@ -95,7 +95,8 @@ Public Class DatePickerEx
         ' Opens the calendar just below the box's top-left corner, in screen coordinates.
         cform.Location = New Point(mskTextBox.PointToScreen(pos).X, mskTextBox.PointToScreen(pos).Y + mskTextBox.Height)
         ' Saves the text as it was when the calendar opened. mskTextBox_TextChanged raises no
-        ' ValueChanged while the text still equals this saved value.
+        ' ValueChanged if the next change leaves the text equal to this saved value, and then
+        ' clears it.
         sCalDateValue = mskTextBox.Text
         cform.MonthSelectMode = _MonthSelectMode    ''月選択モード用
         cform.Show()
@@ -252,6 +253,7 @@ Public Class DatePickerEx
                 RaiseEvent ValueChanged(sender, e)
             End If
         End If
+        sCalDateValue = ""
     End Sub
 
     ''------------------------------------------------------------

@@ -106,8 +106,8 @@ Public Class MulutiCombo
         Try
             ' sItem must hold Code plus DataColumnCount more tab-separated fields, e.g. "A1" &
             ' vbTab & "Widget" & vbTab & "Red" for a count of 2. If there are fewer fields, the
-            ' exception is swallowed and the code is not added to Items. Columns past the count
-            ' stay Nothing.
+            ' exception is swallowed, the code is not added to Items and its slot is dropped
+            ' again. Columns past the count stay Nothing.
             nMaxRow += 1
             ReDim Preserve ListItems(nMaxRow)
             itms = Split(sItem, vbTab)
@@ -129,6 +129,8 @@ Public Class MulutiCombo
             End If
             Items.Add(ListItems(nMaxRow).Code)
         Catch ex As Exception
+            nMaxRow -= 1
+            ReDim Preserve ListItems(nMaxRow)
         End Try
     End Sub
     'Overrides
@@ -136,6 +138,7 @@ Public Class MulutiCombo
         MyBase.OnPaint(e)
     End Sub
     Protected Overrides Sub OnKeyPress(ByVal e As System.Windows.Forms.KeyPressEventArgs)
+        MyBase.OnKeyPress(e)
         If Not Me.ReadOnly Then
             Me.keyPressHandled = False
             Return
@@ -153,6 +156,7 @@ Public Class MulutiCombo
         Me.keyPressHandled = False
     End Sub
     Protected Overrides Sub OnKeyDown(ByVal e As System.Windows.Forms.KeyEventArgs)
+        MyBase.OnKeyDown(e)
         If Me.ReadOnly Then
             ' Delete raises no KeyPress, so it has to be blocked here.
             If e.KeyCode = Keys.Delete Then
@@ -178,6 +182,7 @@ Public Class MulutiCombo
         Dim drawRect As RectangleF
         Dim myBrush As System.Drawing.Brush
         Dim myForeBrush As System.Drawing.Brush
+        Dim myPen As Pen
         Dim cbo As ComboBox
         Dim xPos As Int32
 
@@ -189,12 +194,12 @@ Public Class MulutiCombo
 
             cbo = DirectCast(sender, ComboBox)
 
+            myPen = New Pen(cbo.ForeColor)
             'Check whether selected or not
-            myForeBrush = New SolidBrush(cbo.ForeColor)
             If (e.State And DrawItemState.Selected) Then
                 'Get the brush color when selected
                 myBrush = New SolidBrush(SystemColors.Highlight)
-                myForeBrush = SystemBrushes.HighlightText
+                myForeBrush = New SolidBrush(SystemColors.HighlightText)
             Else
                 'Get the Brush object containing the color used to draw this item
                 myBrush = New SolidBrush(cbo.BackColor)
@@ -221,7 +226,7 @@ Public Class MulutiCombo
             ' starts at the control's width.
             If Me.nDataColumnCount > 0 Then
                 e.Graphics.FillRectangle(myBrush, e.Bounds.X + cbo.Width, e.Bounds.Y, e.Bounds.Width - cbo.Width, e.Bounds.Height)
-                e.Graphics.DrawLine(New Pen(cbo.ForeColor), e.Bounds.X + cbo.Width, e.Bounds.Top, e.Bounds.X + cbo.Width, e.Bounds.Bottom)
+                e.Graphics.DrawLine(myPen, e.Bounds.X + cbo.Width, e.Bounds.Top, e.Bounds.X + cbo.Width, e.Bounds.Bottom)
                 e.Graphics.DrawString(ListItems(e.Index + 1).Name, e.Font, myForeBrush, e.Bounds.X + cbo.Width, e.Bounds.Y)
             End If
             If Me.nDataColumnCount > 1 Then
@@ -229,10 +234,14 @@ Public Class MulutiCombo
                 ' ListWidth 300 and Width 100 gives xPos 100, so Col2 starts at X + 200.
                 xPos = CInt((Me.nListWidth - cbo.Width) / 2)
                 e.Graphics.FillRectangle(myBrush, e.Bounds.X + cbo.Width + xPos, e.Bounds.Y, e.Bounds.Width - cbo.Width, e.Bounds.Height)
-                e.Graphics.DrawLine(New Pen(cbo.ForeColor), e.Bounds.X + cbo.Width + xPos, e.Bounds.Top, e.Bounds.X + cbo.Width + xPos, e.Bounds.Bottom)
+                e.Graphics.DrawLine(myPen, e.Bounds.X + cbo.Width + xPos, e.Bounds.Top, e.Bounds.X + cbo.Width + xPos, e.Bounds.Bottom)
                 e.Graphics.DrawString(ListItems(e.Index + 1).Col2, e.Font, myForeBrush, e.Bounds.X + cbo.Width + xPos, e.Bounds.Y)
             End If
         Catch ex As Exception
+        Finally
+            If myBrush IsNot Nothing Then myBrush.Dispose()
+            If myForeBrush IsNot Nothing Then myForeBrush.Dispose()
+            If myPen IsNot Nothing Then myPen.Dispose()
         End Try
     End Sub
     Protected Overridable Sub MulutiCombo_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.SelectedIndexChanged
@@ -257,7 +266,7 @@ Public Class MulutiCombo
         MyBase.OnValidating(e)
         ' Check whether the combo box is being used in readonly mode
         If bReadOnly Then
-            e.Cancel = True
+            Exit Sub
         End If
         If ListItems Is Nothing Then
             Exit Sub

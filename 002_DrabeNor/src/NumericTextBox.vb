@@ -69,6 +69,7 @@ Public Class NumericTextBox
                 e.Handled = True
             End If
         End If
+        MyBase.OnKeyPress(e)
     End Sub
 
     ' Wenn TextBox den Fokus erhaelt, dann Format auf TextBox anwenden

@@ -44,6 +44,8 @@ Public Class ControlTests
         frm.Controls.Add(mcb)
         frm.Show()
         mcb.AddItem("01" & vbTab & "本社")
+        ' A row short of its name is left out and does not shift the rows after it.
+        mcb.AddItem("03")
         mcb.AddItem("02" & vbTab & "倉庫")
         Dim valid As Integer = 0, errs As Integer = 0
         AddHandler mcb.mcbSelectedValid, Sub(s, e) valid += 1
@@ -62,6 +64,26 @@ Public Class ControlTests
     End Sub
 
     <Fact>
+    Public Sub MulutiCombo_ReadOnlyPassesKeysOnAndLetsFocusGo()
+        Dim mcb As New MulutiCombo With {.ReadOnly = True}
+        frm.Controls.Add(mcb)
+        frm.Show()
+        Dim keys As Integer = 0
+        AddHandler mcb.KeyDown, Sub(s, e) keys += 1
+        AddHandler mcb.KeyPress, Sub(s, e) keys += 1
+
+        CallProtected(mcb, "OnKeyDown", New KeyEventArgs(Windows.Forms.Keys.A))
+        Dim kp As New KeyPressEventArgs("a"c)
+        CallProtected(mcb, "OnKeyPress", kp)
+        Assert.Equal(2, keys)
+        Assert.True(kp.Handled)
+
+        Dim ev As New CancelEventArgs
+        CallProtected(mcb, "OnValidating", ev)
+        Assert.False(ev.Cancel)
+    End Sub
+
+    <Fact>
     Public Sub NumericTextBox_ValueAndFormat()
         Dim txt As New NumericTextBox With {.Format = "#,##0"}
         frm.Controls.Add(txt)
@@ -75,9 +97,12 @@ Public Class ControlTests
         CallProtected(txt, "OnLostFocus", EventArgs.Empty)
         Assert.Equal("0", txt.Text)
 
+        Dim pressed As Integer = 0
+        AddHandler txt.KeyPress, Sub(s, e) pressed += 1
         Dim kp As New KeyPressEventArgs("x"c)
         CallProtected(txt, "OnKeyPress", kp)
         Assert.True(kp.Handled)
+        Assert.Equal(1, pressed)
     End Sub
 
     <Fact>
