@@ -1837,7 +1837,6 @@ namespace AxJVRLIB100Lib
 			// than a property access.
 			if(ocx == null) throw new AxHost.InvalidActiveXStateException("Abort", AxHost.ActiveXInvokeKind.MethodInvoke);
 			ocx.Abort();
-			return ;
 		}
 
 		/// <summary>
@@ -1849,7 +1848,6 @@ namespace AxJVRLIB100Lib
 			// Arguments are forwarded in the exact order the COM interface declares. Reordering
 			// the parameters here would silently swap values at the control.
 			ocx.DrawArc(sx, sy, ex, ey, mx1, my1, mx2, my2, arcmode);
-			return ;
 		}
 
 		/// <summary>
@@ -1861,7 +1859,6 @@ namespace AxJVRLIB100Lib
 			// barsize is a string while the other sizes are integers. This mirrors the COM
 			// signature, and no parsing happens in this wrapper.
 			ocx.DrawBarcode(sx, sy, barheight, barsize, chargap, codetype, checkdigit, angle, barcode);
-			return ;
 		}
 
 		/// <summary>
@@ -1871,7 +1868,6 @@ namespace AxJVRLIB100Lib
 		{
 			if(ocx == null) throw new AxHost.InvalidActiveXStateException("DrawBox", AxHost.ActiveXInvokeKind.MethodInvoke);
 			ocx.DrawBox(sx, sy, ex, ey, round, roundptr);
-			return ;
 		}
 
 		/// <summary>
@@ -1881,7 +1877,6 @@ namespace AxJVRLIB100Lib
 		{
 			if(ocx == null) throw new AxHost.InvalidActiveXStateException("DrawEllipse", AxHost.ActiveXInvokeKind.MethodInvoke);
 			ocx.DrawEllipse(sx, sy, ex, ey);
-			return ;
 		}
 
 		/// <summary>
@@ -1891,7 +1886,6 @@ namespace AxJVRLIB100Lib
 		{
 			if(ocx == null) throw new AxHost.InvalidActiveXStateException("DrawForm", AxHost.ActiveXInvokeKind.MethodInvoke);
 			ocx.DrawForm();
-			return ;
 		}
 
 		/// <summary>
@@ -1901,7 +1895,6 @@ namespace AxJVRLIB100Lib
 		{
 			if(ocx == null) throw new AxHost.InvalidActiveXStateException("DrawGraph", AxHost.ActiveXInvokeKind.MethodInvoke);
 			ocx.DrawGraph(graphtype, sx, sy, width, height, data, fontinfo, numinfo, info1, info2);
-			return ;
 		}
 
 		/// <summary>
@@ -1911,7 +1904,6 @@ namespace AxJVRLIB100Lib
 		{
 			if(ocx == null) throw new AxHost.InvalidActiveXStateException("DrawImage", AxHost.ActiveXInvokeKind.MethodInvoke);
 			ocx.DrawImage(sx, sy, ex, ey, dpi, backMode, image);
-			return ;
 		}
 
 		/// <summary>
@@ -1921,7 +1913,6 @@ namespace AxJVRLIB100Lib
 		{
 			if(ocx == null) throw new AxHost.InvalidActiveXStateException("DrawLine", AxHost.ActiveXInvokeKind.MethodInvoke);
 			ocx.DrawLine(sx, sy, ex, ey);
-			return ;
 		}
 
 		/// <summary>
@@ -1931,7 +1922,6 @@ namespace AxJVRLIB100Lib
 		{
 			if(ocx == null) throw new AxHost.InvalidActiveXStateException("DrawPolygon", AxHost.ActiveXInvokeKind.MethodInvoke);
 			ocx.DrawPolygon(close, mode, points);
-			return ;
 		}
 
 		/// <summary>
@@ -1943,7 +1933,6 @@ namespace AxJVRLIB100Lib
 			// All twelve arguments pass straight through without range checks. Any validation of
 			// coordinates, pitches or flags happens only inside the control.
 			ocx.DrawText(sx, sy, ex, ey, charpitch, linepitch, format, angle, linefeed, kinsoku, wordlap, text);
-			return ;
 		}
 
 		/// <summary>
@@ -1953,7 +1942,6 @@ namespace AxJVRLIB100Lib
 		{
 			if(ocx == null) throw new AxHost.InvalidActiveXStateException("End", AxHost.ActiveXInvokeKind.MethodInvoke);
 			ocx.End();
-			return ;
 		}
 
 		/// <summary>
@@ -1963,7 +1951,6 @@ namespace AxJVRLIB100Lib
 		{
 			if(ocx == null) throw new AxHost.InvalidActiveXStateException("EndDoc", AxHost.ActiveXInvokeKind.MethodInvoke);
 			ocx.EndDoc();
-			return ;
 		}
 
 		/// <summary>
@@ -1973,7 +1960,6 @@ namespace AxJVRLIB100Lib
 		{
 			if(ocx == null) throw new AxHost.InvalidActiveXStateException("NewPage", AxHost.ActiveXInvokeKind.MethodInvoke);
 			ocx.NewPage();
-			return ;
 		}
 
 		/// <summary>
@@ -1983,7 +1969,6 @@ namespace AxJVRLIB100Lib
 		{
 			if(ocx == null) throw new AxHost.InvalidActiveXStateException("RefreshProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
 			ocx.RefreshProperties();
-			return ;
 		}
 
 		/// <summary>
@@ -1993,7 +1978,6 @@ namespace AxJVRLIB100Lib
 		{
 			if(ocx == null) throw new AxHost.InvalidActiveXStateException("SetFieldBarcode", AxHost.ActiveXInvokeKind.MethodInvoke);
 			ocx.SetFieldBarcode(fieldName, barcode);
-			return ;
 		}
 
 		/// <summary>
@@ -2003,7 +1987,6 @@ namespace AxJVRLIB100Lib
 		{
 			if(ocx == null) throw new AxHost.InvalidActiveXStateException("SetFieldGraph", AxHost.ActiveXInvokeKind.MethodInvoke);
 			ocx.SetFieldGraph(fieldName, graphdata);
-			return ;
 		}
 
 		/// <summary>
@@ -2015,7 +1998,6 @@ namespace AxJVRLIB100Lib
 			// line is forwarded as given. Whether grid lines count from zero or one is decided by
 			// the control, not here.
 			ocx.SetFieldGrid(fieldName, line, text);
-			return ;
 		}
 
 		/// <summary>
@@ -2025,7 +2007,6 @@ namespace AxJVRLIB100Lib
 		{
 			if(ocx == null) throw new AxHost.InvalidActiveXStateException("SetFieldImage", AxHost.ActiveXInvokeKind.MethodInvoke);
 			ocx.SetFieldImage(fieldName, imageFileName);
-			return ;
 		}
 
 		/// <summary>
@@ -2035,7 +2016,6 @@ namespace AxJVRLIB100Lib
 		{
 			if(ocx == null) throw new AxHost.InvalidActiveXStateException("SetFieldText", AxHost.ActiveXInvokeKind.MethodInvoke);
 			ocx.SetFieldText(fieldName, text);
-			return ;
 		}
 
 		/// <summary>
@@ -2045,7 +2025,6 @@ namespace AxJVRLIB100Lib
 		{
 			if(ocx == null) throw new AxHost.InvalidActiveXStateException("Start", AxHost.ActiveXInvokeKind.MethodInvoke);
 			ocx.Start();
-			return ;
 		}
 
 		/// <summary>
@@ -2055,7 +2034,6 @@ namespace AxJVRLIB100Lib
 		{
 			if(ocx == null) throw new AxHost.InvalidActiveXStateException("StartDoc", AxHost.ActiveXInvokeKind.MethodInvoke);
 			ocx.StartDoc();
-			return ;
 		}
 
 		/// <summary>
@@ -2065,7 +2043,6 @@ namespace AxJVRLIB100Lib
 		{
 			if(ocx == null) throw new AxHost.InvalidActiveXStateException("MakeDevFile", AxHost.ActiveXInvokeKind.MethodInvoke);
 			ocx.MakeDevFile(filename);
-			return ;
 		}
 
 		/// <summary>
@@ -2075,7 +2052,6 @@ namespace AxJVRLIB100Lib
 		{
 			if(ocx == null) throw new AxHost.InvalidActiveXStateException("AbortDoc", AxHost.ActiveXInvokeKind.MethodInvoke);
 			ocx.AbortDoc();
-			return ;
 		}
 
 		/// <summary>
@@ -2085,7 +2061,6 @@ namespace AxJVRLIB100Lib
 		{
 			if(ocx == null) throw new AxHost.InvalidActiveXStateException("SetFieldLong", AxHost.ActiveXInvokeKind.MethodInvoke);
 			ocx.SetFieldLong(fieldName, lmode, lvalue);
-			return ;
 		}
 
 		/// <summary>
@@ -2095,7 +2070,6 @@ namespace AxJVRLIB100Lib
 		{
 			if(ocx == null) throw new AxHost.InvalidActiveXStateException("SetFieldString", AxHost.ActiveXInvokeKind.MethodInvoke);
 			ocx.SetFieldString(fieldName, lmode, text);
-			return ;
 		}
 
 		/// <summary>
@@ -2105,7 +2079,6 @@ namespace AxJVRLIB100Lib
 		{
 			if(ocx == null) throw new AxHost.InvalidActiveXStateException("SaveFile", AxHost.ActiveXInvokeKind.MethodInvoke);
 			ocx.SaveFile();
-			return ;
 		}
 
 		/// <summary>
@@ -2115,7 +2088,6 @@ namespace AxJVRLIB100Lib
 		{
 			if(ocx == null) throw new AxHost.InvalidActiveXStateException("EmbedFont", AxHost.ActiveXInvokeKind.MethodInvoke);
 			ocx.EmbedFont(fontName);
-			return ;
 		}
 
 		/// <summary>
@@ -2125,7 +2097,6 @@ namespace AxJVRLIB100Lib
 		{
 			if(ocx == null) throw new AxHost.InvalidActiveXStateException("DrawSection", AxHost.ActiveXInvokeKind.MethodInvoke);
 			ocx.DrawSection();
-			return ;
 		}
 
 		/// <summary>
@@ -2138,7 +2109,6 @@ namespace AxJVRLIB100Lib
 			// not checked against the data here.
 			if(ocx == null) throw new AxHost.InvalidActiveXStateException("DrawImageData", AxHost.ActiveXInvokeKind.MethodInvoke);
 			ocx.DrawImageData(sx, sy, ex, ey, dpi, backMode, dataSize, ref imageData);
-			return ;
 		}
 
 		/// <summary>
@@ -2150,7 +2120,6 @@ namespace AxJVRLIB100Lib
 			// unchecked.
 			if(ocx == null) throw new AxHost.InvalidActiveXStateException("SetFieldImageData", AxHost.ActiveXInvokeKind.MethodInvoke);
 			ocx.SetFieldImageData(fieldName, dataSize, ref imageData);
-			return ;
 		}
 
 		/// <summary>
@@ -2162,7 +2131,6 @@ namespace AxJVRLIB100Lib
 			// lmode selects how the control interprets param. This wrapper passes both through
 			// without checking either.
 			ocx.SetParam(lmode, param);
-			return ;
 		}
 
 		/// <summary>
@@ -2174,7 +2142,6 @@ namespace AxJVRLIB100Lib
 			// so it is exposed as a set_Key method taking the index and the value.
 			if(ocx == null) throw new AxHost.InvalidActiveXStateException("set_Key", AxHost.ActiveXInvokeKind.MethodInvoke);
 			ocx.set_Key(index, param0);
-			return ;
 		}
 
         /// <summary>
