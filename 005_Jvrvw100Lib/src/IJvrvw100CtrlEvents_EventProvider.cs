@@ -22,15 +22,11 @@ namespace Jvrvw100Lib
             System.Runtime.InteropServices.ComTypes.IConnectionPoint pcp;
             // Identifies the event interface whose connection point is requested from the
             // container.
-            Guid uuidIJvrvw100CtrlEvents = new Guid(new byte[]
-            {
-                189, 252, 207, 35, 77, 26, 9, 77,
-                170, 139, 232, 19, 214, 204, 155, 251
-            });
+            Guid uuidIJvrvw100CtrlEvents = typeof(IJvrvw100CtrlEvents).GUID;
             m_ConnectionPointContainer.FindConnectionPoint(
                 ref uuidIJvrvw100CtrlEvents,
                 out pcp);
-            m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)pcp;
+            m_ConnectionPoint = pcp;
             // Initialise List to hold event sinks for this source.
             m_aEventSinkHelpers = new ArrayList();
         }
