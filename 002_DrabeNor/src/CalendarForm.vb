@@ -63,11 +63,11 @@ Public Class CalendarForm
 
         ' Format codes 101, 111 and 121 select MM/dd/yyyy, yyyy/MM/dd and yy/MM/dd. Any other code
         ' falls back to yyyy/MM/dd.
-        If _dateFormat = 101 Then
+        If _dateFormat = DatePickerEx.formatString.US Then
             _parentText.Text = Format(MonthCalendar1.SelectionStart, "MM/dd/yyyy")
-        ElseIf _dateFormat = 111 Then
+        ElseIf _dateFormat = DatePickerEx.formatString.JAPAN Then
             _parentText.Text = Format(MonthCalendar1.SelectionStart, "yyyy/MM/dd")
-        ElseIf _dateFormat = 121 Then
+        ElseIf _dateFormat = DatePickerEx.formatString.JP_SHORT Then
             _parentText.Text = Format(MonthCalendar1.SelectionStart, "yy/MM/dd")
         Else
             _parentText.Text = Format(MonthCalendar1.SelectionStart, "yyyy/MM/dd")
