@@ -1,7 +1,7 @@
 Public Class SMF3300
     Dim dtTbl As DataTable = New DataTable
 
-    Private Sub frmNCX7110_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub SMF3300_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Call Me.forminit()
         Call DataLoad()
         Call grdSetting.GetFormSize(Me, dgvMain)
@@ -9,7 +9,7 @@ Public Class SMF3300
         '##ログ出力
         Call formLoadWriteLog(Me.Name, Me.Text)
     End Sub
-    Private Sub frmNCX7110_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
+    Private Sub SMF3300_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
         '##ログ出力
         Call formCloseWriteLog(Me.Name, Me.Text)
         ' グリッド位置保存
