@@ -255,14 +255,14 @@ Public Class SMF2200
     Private Sub DataLoad()
         Try
             Cursor.Current = Cursors.WaitCursor
-            Using cmd As clsSqlDbIf = New clsSqlDbIf(sqlPreference, True)
+            Using cSqlDb As clsSqlDbIf = New clsSqlDbIf(sqlPreference, True)
                 ' The fixed "1=1 " lets each condition from MakeSqlString start with AND whether
                 ' or not an earlier one was added.
                 Dim sWhere As String = "1=1 "
-                sWhere &= cmd.MakeSqlString("t_io_monthly.item_cd", txtItemCD.Text, clsSqlDbIf.MatchPattern.ForwardMatch, "AND")
-                sWhere &= cmd.MakeSqlString("(SELECT item_name FROM m_item WHERE m_item.item_cd = t_io_monthly.item_cd)", txtItemName.Text, clsSqlDbIf.MatchPattern.CenterMatch, "AND")
-                sWhere &= cmd.MakeSqlString("t_io_monthly.location", cmbLocation.Text, clsSqlDbIf.MatchPattern.ForwardMatch, "AND")
-                sWhere &= cmd.MakeSqlString("t_io_monthly.monthly", cmbMonth.Text, clsSqlDbIf.MatchPattern.ForwardMatch, "AND")
+                sWhere &= cSqlDb.MakeSqlString("t_io_monthly.item_cd", txtItemCD.Text, clsSqlDbIf.MatchPattern.ForwardMatch, "AND")
+                sWhere &= cSqlDb.MakeSqlString("(SELECT item_name FROM m_item WHERE m_item.item_cd = t_io_monthly.item_cd)", txtItemName.Text, clsSqlDbIf.MatchPattern.CenterMatch, "AND")
+                sWhere &= cSqlDb.MakeSqlString("t_io_monthly.location", cmbLocation.Text, clsSqlDbIf.MatchPattern.ForwardMatch, "AND")
+                sWhere &= cSqlDb.MakeSqlString("t_io_monthly.monthly", cmbMonth.Text, clsSqlDbIf.MatchPattern.ForwardMatch, "AND")
                 'カーソル行の位置を探す
                 Dim idx As Integer = -1
                 If Me.dgvMain.RowCount > 0 Then
@@ -299,7 +299,7 @@ Public Class SMF2200
                                 m_item ON TIO.item_cd = m_item.item_cd
                         ORDER BY TIO.item_cd, TIO.monthly", sWhere)
                 End If
-                cmd.GetDataAll(dtMain, sSql)
+                cSqlDb.GetDataAll(dtMain, sSql)
                 Me.dgvMain.DataSource = dtMain
                 ' Clearing the view sort keeps the row order from the SQL ORDER BY.
                 dtMain.DefaultView.Sort = ""

@@ -262,24 +262,24 @@ Public Class SMF2700
                 If (chkNone.Checked And chkMache.Checked And chkUnMatch.Checked And chkDone.Checked) Or (chkNone.Checked = False And chkMache.Checked = False And chkUnMatch.Checked = False And chkDone.Checked = False) Then
                     ' 対象全て
                 Else
-                    Dim sWhere2 As String = ""
+                    Dim sWhereStatus As String = ""
                     If chkNone.Checked Then
                         ' These conditions mirror the row colouring in SetGridColor. Match and
                         ' unmatch both require an entry date and no confirm date, and they differ
                         ' only in whether the difference is zero.
-                        sWhere2 &= If(sWhere2 = "", "", " Or ") & " t_inv_entry.entry_date IS NULL "
+                        sWhereStatus &= If(sWhereStatus = "", "", " Or ") & " t_inv_entry.entry_date IS NULL "
                     End If
                     If chkMache.Checked Then
-                        sWhere2 &= If(sWhere2 = "", "", " Or ") & " t_inv_entry.entry_date IS NOT NULL AND t_inv_entry.decide_date IS NULL AND ( t_inv_entry.actual_qty - t_inv_entry.estimate_qty ) = 0 "
+                        sWhereStatus &= If(sWhereStatus = "", "", " Or ") & " t_inv_entry.entry_date IS NOT NULL AND t_inv_entry.decide_date IS NULL AND ( t_inv_entry.actual_qty - t_inv_entry.estimate_qty ) = 0 "
                     End If
                     If chkUnMatch.Checked Then
-                        sWhere2 &= If(sWhere2 = "", "", " Or ") & " t_inv_entry.entry_date IS NOT NULL AND t_inv_entry.decide_date IS NULL AND ( t_inv_entry.actual_qty - t_inv_entry.estimate_qty ) <> 0 "
+                        sWhereStatus &= If(sWhereStatus = "", "", " Or ") & " t_inv_entry.entry_date IS NOT NULL AND t_inv_entry.decide_date IS NULL AND ( t_inv_entry.actual_qty - t_inv_entry.estimate_qty ) <> 0 "
                     End If
                     If chkDone.Checked Then
-                        sWhere2 &= If(sWhere2 = "", "", " Or ") & " t_inv_entry.decide_date IS NOT NULL "
+                        sWhereStatus &= If(sWhereStatus = "", "", " Or ") & " t_inv_entry.decide_date IS NOT NULL "
                     End If
-                    If sWhere2 <> "" Then
-                        sWhere &= " AND ( " & sWhere2 & " ) "
+                    If sWhereStatus <> "" Then
+                        sWhere &= " AND ( " & sWhereStatus & " ) "
                     End If
                 End If
 
