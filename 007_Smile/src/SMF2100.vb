@@ -293,10 +293,9 @@ Public Class SMF2100
         ' With no current row there is nothing to edit, so the click does nothing.
         If Me.dgvMain.CurrentRow IsNot Nothing Then
             ' SMF2110 receives the row_id of the selected movement.
-            Dim selForm As Form = New SMF2110(CLng(Me.dgvMain.CurrentRow.Cells("row_id").Value))
             ' The list reloads only when the dialog returns OK, so cancelling leaves the current
             ' list and position as they are.
-            If OpenForm(selForm, Nothing) = DialogResult.OK Then
+            If OpenForm(New SMF2110(CLng(Me.dgvMain.CurrentRow.Cells("row_id").Value)), Nothing) = DialogResult.OK Then
                 'データの読込
                 DataLoad()
             End If
@@ -305,8 +304,7 @@ Public Class SMF2100
 
     Private Sub btnAdd_Click(sender As Object, e As EventArgs) Handles btnAdd.Click
         ' Passing 0 instead of an existing row_id opens SMF2110 for a new entry.
-        Dim selForm As Form = New SMF2110(0)
-        If OpenForm(selForm, Nothing) = DialogResult.OK Then
+        If OpenForm(New SMF2110(0), Nothing) = DialogResult.OK Then
             'データの読込
             DataLoad()
         End If

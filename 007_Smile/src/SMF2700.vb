@@ -351,9 +351,8 @@ Public Class SMF2700
         If dgvMain.CurrentRow.Cells("decide_date").Value IsNot System.DBNull.Value Then
             Call MessageShow(LogDiv.MsgInformation, "棚卸確定済の行は編集できません。", Me.Text)
         Else
-            Dim f As Form = New SMF2710(dgvMain.CurrentRow.Cells("row_id").Value, lblMonth.Text)
             ' The grid reloads only when the dialog returns OK; cancelling keeps the current view.
-            If OpenForm(f) = DialogResult.OK Then
+            If OpenForm(New SMF2710(dgvMain.CurrentRow.Cells("row_id").Value, lblMonth.Text)) = DialogResult.OK Then
                 Call DataLoad()
             End If
         End If
@@ -361,8 +360,7 @@ Public Class SMF2700
 
     Private Sub btnAdd_Click(sender As Object, e As EventArgs) Handles btnAdd.Click
         ' Row id 0 is passed instead of a grid row's id.
-        Dim f As Form = New SMF2710(0, lblMonth.Text)
-        If OpenForm(f) = DialogResult.OK Then
+        If OpenForm(New SMF2710(0, lblMonth.Text)) = DialogResult.OK Then
             Call DataLoad()
         End If
     End Sub
@@ -394,9 +392,8 @@ Public Class SMF2700
             ' 選択行を更新リストに設定
             sLocaAry.Add(ConsRow("location").ToString())
         Next
-        Dim sLocaArr As String() = sLocaAry.Distinct().ToArray()
 
-        Call DecideInventory(sLocaArr)
+        Call DecideInventory(sLocaAry.Distinct().ToArray())
 
     End Sub
 

@@ -194,9 +194,8 @@ Public Class SMF3500
     ''' </summary>
     Private Sub btnImport_Click(sender As Object, e As EventArgs) Handles btnImport.Click
         'マスタ系インポート共通画面へ
-        Dim frm As Form = New SMF3000("PLACE")
         ' An import that went through (OK) reloads the grid.
-        If OpenForm(frm, Nothing) = DialogResult.OK Then DataLoad()
+        If OpenForm(New SMF3000("PLACE"), Nothing) = DialogResult.OK Then DataLoad()
     End Sub
 
 End Class

@@ -182,8 +182,7 @@ Public Class SMF3600
 
     Private Sub btnImport_Click(sender As Object, e As EventArgs) Handles btnImport.Click
 
-        Dim frm As Form = New SMF3000("SERVE") 'Excel取込
-        If OpenForm(frm, Nothing) = DialogResult.OK Then DataLoad()
+        If OpenForm(New SMF3000("SERVE"), Nothing) = DialogResult.OK Then DataLoad() 'Excel取込
 
     End Sub
 End Class
