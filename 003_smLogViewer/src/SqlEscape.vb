@@ -191,9 +191,6 @@ Module SqlEscape
 
     End Function
 
-    ''' <summary>
-    ''' MakeSqlString compares mode with 0 directly, so FullMatch must stay 0.
-    ''' </summary>
     Public Enum MatchPattern
         FullMatch = 0
         ForwardMatch = 1
@@ -216,7 +213,7 @@ Module SqlEscape
 
         ' An equality comparison treats %, _ and [ literally, so only quotes are doubled on this
         ' path.
-        If mode = 0 Then
+        If mode = MatchPattern.FullMatch Then
             Return String.Format(" {2} {0} = '{1}' ", sStrField, sStrValue, sConjunction)
         Else
             ' "[" must be escaped before the other replacements; otherwise the brackets they

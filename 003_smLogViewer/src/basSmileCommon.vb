@@ -13,8 +13,7 @@ Module basSmileCommon
 
 #Region " 定数 "
     ''' <summary>
-    ''' AllocPickList compares the order division with the literal 1, so only this value takes the
-    ''' rack-area path.
+    ''' Only this order division takes AllocPickList's rack-area path.
     ''' </summary>
     Public Const SHIPPMENT As Integer = 1       ' 出荷指示
     Public Const SUPPLYMENT As Integer = 2       ' 補正指示
@@ -79,7 +78,7 @@ Module basSmileCommon
         Dim resTmp As DataTable
 
         ' 出荷指示のみ未ロケ対応処理
-        If (nOrderDiv = 1) Then
+        If (nOrderDiv = SHIPPMENT) Then
             Dim resItem = New DataTable
             sTmpSql = "SELECT * FROM m_item WHERE item_cd=" & sqlDb.sqlStrEsc(sItemCD)
             If sqlDb.GetDataAll(resItem, sTmpSql) > 0 Then
@@ -193,7 +192,7 @@ Module basSmileCommon
         End If
 
         ' 出荷指示のみ未ロケ対応処理
-        If (nOrderDiv = 1) And (nPickQty > Decimal.Zero) Then
+        If (nOrderDiv = SHIPPMENT) And (nPickQty > Decimal.Zero) Then
             ' For shipments, whatever the locations could not cover goes to the rack area; on
             ' success the function returns zero.
             If (RackAreaPick(nPickNo, nOrderDiv, nOrderRowID, sItemCD, nPickQty, sqlDb, sLog) = True) Then
