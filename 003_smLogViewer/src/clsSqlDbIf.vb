@@ -232,7 +232,7 @@ Public Class clsSqlDbIf
     End Function
 
     Public Function ExecuteScalar(sSql As String, Optional tot As Integer = -1) As Object
-        Dim obj As Object
+        Dim value As Object
         Try
             Using command As SqlCommand = New SqlCommand(sSql, cnn, tran)
                 If tot > -1 Then
@@ -240,7 +240,7 @@ Public Class clsSqlDbIf
                 Else
                     command.CommandTimeout = CmdTimeout
                 End If
-                obj = command.ExecuteScalar & ""
+                value = command.ExecuteScalar & ""
             End Using
             LastErrorMessage = ""
             LastErrorCode = 0
@@ -256,7 +256,7 @@ Public Class clsSqlDbIf
                 "MSG:" & ex.Message
             Throw New Exception(LastErrorMessage, ex)
         End Try
-        Return obj
+        Return value
     End Function
 
     Public Function CreatSqlCommand(sActionQuery As String) As SqlCommand
@@ -616,40 +616,40 @@ Public Class clsSqlDbIf
     End Function
 
     Public Function sqlMultiLikeEsc(ByVal field As String, ByVal value As String, Optional mode As MatchPattern = MatchPattern.CenterMatch, Optional bool As String = "OR") As String
-        Dim str As String = ""
+        Dim sReturn As String = ""
         Dim items() As String
 
         If value.Equals("") Then
-            str = "NULL "
-            Return " ( " & str & " ) "
+            sReturn = "NULL "
+            Return " ( " & sReturn & " ) "
         End If
-        Dim tmp As String = value
+        Dim val As String = value
         Dim regexBlank As New Regex("(\s)\1{1,}")
-        tmp = tmp.Replace("　", " ")
-        tmp = Trim(tmp)
-        tmp = regexBlank.Replace(tmp, " ")
-        tmp = tmp.Replace("'", "''")
-        tmp = tmp.Replace("[", "[[]")
-        tmp = tmp.Replace("%", "[%]")
-        tmp = tmp.Replace("_", "[_]")
-        tmp = tmp.Replace("^", "[^]")
-        items = Split(tmp, " ")
+        val = val.Replace("　", " ")
+        val = Trim(val)
+        val = regexBlank.Replace(val, " ")
+        val = val.Replace("'", "''")
+        val = val.Replace("[", "[[]")
+        val = val.Replace("%", "[%]")
+        val = val.Replace("_", "[_]")
+        val = val.Replace("^", "[^]")
+        items = Split(val, " ")
         For i As Integer = 0 To items.Count - 1
-            str = str & IIf(str = "", "", " " & bool & " ")
+            sReturn = sReturn & IIf(sReturn = "", "", " " & bool & " ")
             Select Case mode
                 Case MatchPattern.FullMatch
-                    str = str & "( " & field & " LIKE '" & items(i) & "' ) "
+                    sReturn = sReturn & "( " & field & " LIKE '" & items(i) & "' ) "
                 Case MatchPattern.ForwardMatch
-                    str = str & "( " & field & " LIKE '" & items(i) & "%' ) "
+                    sReturn = sReturn & "( " & field & " LIKE '" & items(i) & "%' ) "
                 Case MatchPattern.CenterMatch
-                    str = str & "( " & field & " LIKE '%" & items(i) & "%' ) "
+                    sReturn = sReturn & "( " & field & " LIKE '%" & items(i) & "%' ) "
                 Case MatchPattern.BackwardMatch
-                    str = str & "( " & field & " LIKE '%" & items(i) & "' ) "
+                    sReturn = sReturn & "( " & field & " LIKE '%" & items(i) & "' ) "
                 Case Else
-                    str = str & "( " & field & " LIKE '" & items(i) & "%' ) "
+                    sReturn = sReturn & "( " & field & " LIKE '" & items(i) & "%' ) "
             End Select
         Next
-        Return " ( " & str & " ) "
+        Return " ( " & sReturn & " ) "
     End Function
 
 End Class
