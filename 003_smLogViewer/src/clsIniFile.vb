@@ -78,8 +78,7 @@ Public Class clsIniFile
     ' -------------------------------------------
     Public Function sGetCurretDir() As String
         ' 自分がいるカレントディレクトリを取得する
-        Dim sCurrentPath As String = System.IO.Directory.GetCurrentDirectory()
-        sGetCurretDir = sCurrentPath
+        sGetCurretDir = System.IO.Directory.GetCurrentDirectory()
     End Function
 
     ' -------------------------------------------
@@ -106,9 +105,9 @@ Public Class clsIniFile
             nGetIniFile = GetPrivateProfileInt(sIniSection, sIniEntry, nDefaultInteger, sIniFile)
         Else
             Dim nRet As Integer = GetPrivateProfileString(sIniSection, sIniEntry, sDefaultString, sDllBuff, BUFFER_SIZE, sIniFile)
-            Dim sdummy As String = Left(sDllBuff, nRet)
-            If IsNumeric(sdummy) Then
-                nGetIniFile = CInt(sdummy)
+            Dim sValue As String = Left(sDllBuff, nRet)
+            If IsNumeric(sValue) Then
+                nGetIniFile = CInt(sValue)
             Else
                 nGetIniFile = nDefaultInteger
             End If
