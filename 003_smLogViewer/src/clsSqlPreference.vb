@@ -47,23 +47,23 @@ Public Class clsSqlPreference
 
         End If
 
-        Dim sList As SqlClient.SqlConnectionStringBuilder = New SqlClient.SqlConnectionStringBuilder()
+        Dim oCon As SqlClient.SqlConnectionStringBuilder = New SqlClient.SqlConnectionStringBuilder()
 
         ' The two values are joined as written, so localhost and \sqlexpress give
         ' localhost\sqlexpress. Instance must start with a backslash or be empty.
-        sList.Item("Data Source") = IpAddr & Instance
-        sList.Item("Initial Catalog") = DbName
+        oCon.Item("Data Source") = IpAddr & Instance
+        oCon.Item("Initial Catalog") = DbName
         ' Windows sign-in is used only when both fields are blank. If only one is blank, SQL
         ' credentials are still sent.
         If (UserID = "" And Password = "") Then
-            sList.Item("Integrated Security") = "True"
+            oCon.Item("Integrated Security") = "True"
         Else
-            sList.Item("User ID") = UserID
-            sList.Item("Password") = Password
+            oCon.Item("User ID") = UserID
+            oCon.Item("Password") = Password
         End If
         ' The file's ConnectionTimeout; the argument when it sets none.
-        sList.Item("Connection Timeout") = If(ConnectionTimeout > 0, ConnectionTimeout, nCnnTimeout)
-        SqlConnectionString = sList.ConnectionString
+        oCon.Item("Connection Timeout") = If(ConnectionTimeout > 0, ConnectionTimeout, nCnnTimeout)
+        SqlConnectionString = oCon.ConnectionString
 
         ' Environment.Exit ends the whole process with exit code 0.
         If Not ServerPing(IpAddr) Then
