@@ -174,7 +174,7 @@ Public Class SMF1310
         Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
     End Sub
 
-    Private Sub SMF1210_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub SMF1310_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
     End Sub
 End Class
