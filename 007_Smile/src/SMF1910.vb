@@ -1,6 +1,6 @@
 Public Class SMF1910
     Private drRow() As DataRow
-    Private nMode As Integer = 1
+    Private nMode As Integer = SHIPPMENT
     Private sTable As String
 
     Public Sub New(ByVal _drRow() As DataRow, ByVal _nMode As Integer, ByVal _bNewMode As Boolean)
@@ -13,9 +13,9 @@ Public Class SMF1910
         ' Mode 1 works on shipment lines and mode 2 on supply lines. Only these two values set the
         ' table name used by every query here.
         Select Case nMode
-            Case 1
+            Case SHIPPMENT
                 sTable = "t_shipment"
-            Case 2
+            Case SUPPLYMENT
                 sTable = "t_supply"
         End Select
 
@@ -110,7 +110,7 @@ Public Class SMF1910
             For Each r As DataRow In drRow
                 Dim strLocationCd As String = ""
                 ' Only supply lines pass a rack address. Shipment lines pass an empty location.
-                If nMode = 2 Then
+                If nMode = SUPPLYMENT Then
                     strLocationCd = r("rack_addr")
                 End If
 

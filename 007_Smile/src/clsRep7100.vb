@@ -84,9 +84,9 @@ Public Class clsRep7100
 
         '印刷モードによりタイトル分け
         Select Case nMode
-            Case 1
+            Case SHIPPMENT
                 sReportName = "ピッキングリスト　【出庫】"
-            Case 2
+            Case SUPPLYMENT
                 sReportName = "ピッキングリスト　【補充】"
         End Select
 
@@ -157,7 +157,7 @@ Public Class clsRep7100
             Dim dtTest As New DataTable
 
             Select Case nMode
-                Case 1
+                Case SHIPPMENT
 
                     sSQL = "SELECT  t_picking.pick_no, t_picking.location, t_picking.is_allocate, t_picking.order_qty, t_picking.item_cd, t_picking.rack_addr,
                             m_item.item_name, m_item.box_qty, m_item.big_qty, m_item.cpt_qty, m_serve.serve_name,
@@ -172,7 +172,7 @@ Public Class clsRep7100
                     WHERE t_picking.pick_no IN ( " & SafeIdList(sSelID) & " )
                     ORDER BY t_picking.pick_no, t_picking.is_allocate DESC, t_picking.location, t_picking.order_qty"
 
-                Case 2
+                Case SUPPLYMENT
 
                     sSQL = "SELECT  t_picking.pick_no, t_picking.location, t_picking.is_allocate, t_picking.order_qty, t_picking.item_cd, t_picking.rack_addr,
                             m_item.item_name, m_item.box_qty, m_item.big_qty, m_item.cpt_qty
@@ -266,11 +266,11 @@ Public Class clsRep7100
 
                 'オーダー済み
                 Select Case nMode
-                    Case 1
+                    Case SHIPPMENT
                         nRet = JVRVBNETDLL.jvSetFieldText(pID, "TableNo", dtTest.Rows(i)("table_no") & "")
                         nRet = JVRVBNETDLL.jvSetFieldText(pID, "LineNo", dtTest.Rows(i)("line_no") & "")
                         nRet = JVRVBNETDLL.jvSetFieldText(pID, "OrderNo", dtTest.Rows(i)("order_no") & "")
-                    Case 2
+                    Case SUPPLYMENT
                 End Select
 
                 nRet = JVRVBNETDLL.jvSetFieldText(pID, "ItemCD", dtTest.Rows(i)("item_cd") & "")
@@ -305,7 +305,7 @@ Public Class clsRep7100
 
                 'オーダー済み
                 Select Case nMode
-                    Case 1
+                    Case SHIPPMENT
 
                         'ラック番号をセット
                         Dim sReturnValue As String
@@ -321,7 +321,7 @@ Public Class clsRep7100
                         nRet = JVRVBNETDLL.jvSetFieldText(pID, "ServeName", dtTest.Rows(i)("serve_name") & "")
                         nRet = JVRVBNETDLL.jvSetFieldText(pID, "Memo", dtTest.Rows(i)("memo") & "")
 
-                    Case 2
+                    Case SUPPLYMENT
                         nRet = JVRVBNETDLL.jvSetFieldText(pID, "RackAddr", dtTest.Rows(i)("rack_addr") & "")
                 End Select
 
