@@ -399,9 +399,9 @@ Public Class clsRep7200
         ' Order type 1 and 2 get supplier and in-house titles. Any other value is titled as a
         ' replenishment list.
         Select Case nOrderDiv
-            Case 1
+            Case ArrivalDiv.FROM_SUPPLIER
                 sReportName = String.Format("【{0}分】　{1}リスト （国内仕入先）", Format(dtPlanDate, "MM/dd"), ioDivArrval)
-            Case 2
+            Case ArrivalDiv.FROM_COMPANY
                 sReportName = String.Format("【{0}分】　{1}リスト （国内社内）", Format(dtPlanDate, "MM/dd"), ioDivArrval)
             Case Else
                 sReportName = String.Format("【{0}分】　補充入庫リスト", Format(dtPlanDate, "MM/dd"))
