@@ -331,7 +331,7 @@ Public Class clsRep7100
                 nLineNo += 1
 
                 'Tポジションの情報を取得しておく
-                nHeightCurrentTop = jvrvbnetdll.jvGetLong(pID, 25)
+                nHeightCurrentTop = jvrvbnetdll.jvGetLong(pID, JV_CURRENT_TOP)
 
             Next
 
@@ -368,12 +368,12 @@ Public Class clsRep7100
     Private Sub DrawReportHeader(ByVal nPickNo As Long)
 
         '上から２行目以降からスタート
-        nHeightCurrentTop = jvrvbnetdll.jvGetLong(pID, 25)
+        nHeightCurrentTop = jvrvbnetdll.jvGetLong(pID, JV_CURRENT_TOP)
         ' If the header would run past nHeightPageMax, the page is ended first so the header
         ' starts on a fresh page.
         If Not nHeightCurrentTop + nHeightHeader <= nHeightPageMax Then
             nRet = jvrvbnetdll.jvEndPage(pID)
-            nHeightCurrentTop = jvrvbnetdll.jvGetLong(pID, 25)
+            nHeightCurrentTop = jvrvbnetdll.jvGetLong(pID, JV_CURRENT_TOP)
         End If
 
         'ページカウントを＋＋
@@ -391,13 +391,13 @@ Public Class clsRep7100
 
         nRet = JVRVBNETDLL.jvDrawSection(pID, 1)
 
-        nHeightCurrentTop = jvrvbnetdll.jvGetLong(pID, 25)
+        nHeightCurrentTop = jvrvbnetdll.jvGetLong(pID, JV_CURRENT_TOP)
     End Sub
 
     Private Sub DrawReportFooter()
 
         nRet = JVRVBNETDLL.jvEndPage(pID)
-        nHeightCurrentTop = jvrvbnetdll.jvGetLong(pID, 25)
+        nHeightCurrentTop = jvrvbnetdll.jvGetLong(pID, JV_CURRENT_TOP)
 
     End Sub
     ' レポートの初期化
@@ -408,25 +408,25 @@ Public Class clsRep7100
         ' レポートオブジェクトの生成
         If bPreview Then
             ' プレビュー表示の場合
-            pID = jvrvbnetdll.jvCreate(5, 0, 0, 0, 29700, 21000, sRdfFileName)
+            pID = jvrvbnetdll.jvCreate(JV_RDF, 0, 0, 0, A4_YOKO_WIDTH, A4_YOKO_HIGHT, sRdfFileName)
         Else
             ' nMaxPage is still 0 only on the counting pass, which writes to the RDF file. The
             ' later direct-print pass is created with no file name.
             If nMaxPage = 0 Then
-                pID = jvrvbnetdll.jvCreate(5, 0, 0, 0, 29700, 21000, sRdfFileName)
+                pID = jvrvbnetdll.jvCreate(JV_RDF, 0, 0, 0, A4_YOKO_WIDTH, A4_YOKO_HIGHT, sRdfFileName)
             Else
-                pID = jvrvbnetdll.jvCreate(2, 0, 0, 0, 29700, 21000, "")
+                pID = jvrvbnetdll.jvCreate(JV_PRINTER, 0, 0, 0, A4_YOKO_WIDTH, A4_YOKO_HIGHT, "")
             End If
         End If
 
         ' プリンタドライバの設定
-        nRet = JVRVBNETDLL.jvSetDevMode(pID, 1, sSelectPrinter, String.Format("{0},{1},", 2L, 9L))
+        nRet = JVRVBNETDLL.jvSetDevMode(pID, 1, sSelectPrinter, String.Format("{0},{1},", JV_ORIENT_LANDSCAPE, JV_SIZE_A4))
 
         If nRet <> 0 Then
             Select Case nRet
-                Case -10
+                Case JV_ERR_PRINTERNAME
                     MessageBox.Show("[" & nRet & "]:プリンタドライバ名が正しくありません。", My.Application.Info.Title, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                Case -2
+                Case JV_ERR_PARAMETER
                     MessageBox.Show("[" & nRet & "]:プリンタドライバのパラメータ設定が正しくありません。", My.Application.Info.Title, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Case Else
                     MessageBox.Show("[" & nRet & "]:プリンタドライバ設定でエラーが発生しました。", My.Application.Info.Title, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -460,16 +460,16 @@ Public Class clsRep7100
             Else
 
                 ' セクション(高さ)の取得
-                nHeightPageMax = jvrvbnetdll.jvGetLong(pID, 27)
+                nHeightPageMax = jvrvbnetdll.jvGetLong(pID, JV_DRAW_HEIGHT)
 
                 nRet = JVRVBNETDLL.jvSetSection(pID, "page_header")
-                nHeightHeader = jvrvbnetdll.jvGetLong(pID, 24)
+                nHeightHeader = jvrvbnetdll.jvGetLong(pID, JV_SECTION_HEIGHT)
 
                 nRet = JVRVBNETDLL.jvSetSection(pID, "row")
-                nHeightDetail = jvrvbnetdll.jvGetLong(pID, 24)
+                nHeightDetail = jvrvbnetdll.jvGetLong(pID, JV_SECTION_HEIGHT)
 
                 nRet = JVRVBNETDLL.jvSetSection(pID, "page_footer")
-                nHeightFooter = jvrvbnetdll.jvGetLong(pID, 24)
+                nHeightFooter = jvrvbnetdll.jvGetLong(pID, JV_SECTION_HEIGHT)
 
                 ' 印刷の開始
                 nRet = JVRVBNETDLL.jvStartDoc(pID, sPrintDocumentName, "")

@@ -343,7 +343,7 @@ Public Class clsRep7200
                 nLineNo += 1
 
                 '現在の高さを取得
-                nHeightCurrentTop = jvrvbnetdll.jvGetLong(CInt(pID), 25)
+                nHeightCurrentTop = jvrvbnetdll.jvGetLong(CInt(pID), JV_CURRENT_TOP)
 
             Next
 
@@ -389,11 +389,11 @@ Public Class clsRep7200
     Private Sub DrawReportHeader(ByVal dtPlanDate As DateTime, ByVal nOrderDiv As Integer)
 
         '現在の高さを取得
-        nHeightCurrentTop = jvrvbnetdll.jvGetLong(CInt(pID), 25)
+        nHeightCurrentTop = jvrvbnetdll.jvGetLong(CInt(pID), JV_CURRENT_TOP)
 
         If nHeightCurrentTop + nHeightHeader > nHeightPageMax Then
             nRet = jvrvbnetdll.jvEndPage(CInt(pID))
-            nHeightCurrentTop = jvrvbnetdll.jvGetLong(CInt(pID), 25)
+            nHeightCurrentTop = jvrvbnetdll.jvGetLong(CInt(pID), JV_CURRENT_TOP)
         End If
 
         ' Order type 1 and 2 get supplier and in-house titles. Any other value is titled as a
@@ -423,7 +423,7 @@ Public Class clsRep7200
         nRet = jvrvbnetdll.jvDrawSection(CInt(pID), 1)
 
         '現在の高さを取得
-        nHeightCurrentTop = jvrvbnetdll.jvGetLong(CInt(pID), 25)
+        nHeightCurrentTop = jvrvbnetdll.jvGetLong(CInt(pID), JV_CURRENT_TOP)
 
     End Sub
 
@@ -433,7 +433,7 @@ Public Class clsRep7200
     Private Sub DrawReportFooter()
 
         nRet = jvrvbnetdll.jvEndPage(CInt(pID))
-        nHeightCurrentTop = jvrvbnetdll.jvGetLong(CInt(pID), 25)
+        nHeightCurrentTop = jvrvbnetdll.jvGetLong(CInt(pID), JV_CURRENT_TOP)
 
     End Sub
 
@@ -453,26 +453,26 @@ Public Class clsRep7200
         'プレビュー画面ではビットマップファイルを参照してプレビュー表示を行います。
         If bPreview Then
             'プレビュー用レポートファイル生成
-            pID = jvrvbnetdll.jvCreate(5, Nothing, Nothing, Nothing, 29700, 21000, sRdfFileName)
+            pID = jvrvbnetdll.jvCreate(JV_RDF, Nothing, Nothing, Nothing, A4_YOKO_WIDTH, A4_YOKO_HIGHT, sRdfFileName)
         Else
             ' With no page total yet, the output goes to an RDF file only for counting. Once a
             ' total exists, the output goes to the printer.
             If nMaxPage = 0 Then
                 'ビットマップファイル作成
-                pID = jvrvbnetdll.jvCreate(5, Nothing, Nothing, Nothing, 29700, 21000, sRdfFileName)
+                pID = jvrvbnetdll.jvCreate(JV_RDF, Nothing, Nothing, Nothing, A4_YOKO_WIDTH, A4_YOKO_HIGHT, sRdfFileName)
             Else
                 'レポート印刷
-                pID = jvrvbnetdll.jvCreate(2, Nothing, Nothing, Nothing, 29700, 21000, "")
+                pID = jvrvbnetdll.jvCreate(JV_PRINTER, Nothing, Nothing, Nothing, A4_YOKO_WIDTH, A4_YOKO_HIGHT, "")
             End If
         End If
         '用紙指定
-        nRet = jvrvbnetdll.jvSetDevMode(CInt(pID), 1, sSelectPrinter, String.Format("{0},{1},", 2L, 9L))
+        nRet = jvrvbnetdll.jvSetDevMode(CInt(pID), 1, sSelectPrinter, String.Format("{0},{1},", JV_ORIENT_LANDSCAPE, JV_SIZE_A4))
         ' A nonzero return from jvSetDevMode stops initialization here, before the form is loaded.
         If nRet <> 0 Then
             Select Case nRet
-                Case -10
+                Case JV_ERR_PRINTERNAME
                     MessageBox.Show("[" & nRet & "]:プリンタドライバ名が正しくありません。", My.Application.Info.Title, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                Case -2
+                Case JV_ERR_PARAMETER
                     MessageBox.Show("[" & nRet & "]:プリンタドライバのパラメータ設定が正しくありません。", My.Application.Info.Title, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Case Else
                     MessageBox.Show("[" & nRet & "]:プリンタドライバ設定でエラーが発生しました。", My.Application.Info.Title, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -497,19 +497,19 @@ Public Class clsRep7200
 
         'Headerサイズのチェック
         'Page-Maxサイズの取得
-        nHeightPageMax = jvrvbnetdll.jvGetLong(CInt(pID), 27)
+        nHeightPageMax = jvrvbnetdll.jvGetLong(CInt(pID), JV_DRAW_HEIGHT)
 
         'ヘッダー継続判断サイズの取得
         nRet = jvrvbnetdll.jvSetSection(CInt(pID), "page_header")
-        nHeightHeader = jvrvbnetdll.jvGetLong(CInt(pID), 24)
+        nHeightHeader = jvrvbnetdll.jvGetLong(CInt(pID), JV_SECTION_HEIGHT)
 
         '明細行継続判断サイズの取得
         nRet = jvrvbnetdll.jvSetSection(CInt(pID), "row")
-        nHeightDetail = jvrvbnetdll.jvGetLong(CInt(pID), 24)
+        nHeightDetail = jvrvbnetdll.jvGetLong(CInt(pID), JV_SECTION_HEIGHT)
 
         'フッター継続判断サイズの取得
         nRet = jvrvbnetdll.jvSetSection(CInt(pID), "page_footer")
-        nHeightFooter = jvrvbnetdll.jvGetLong(CInt(pID), 24)
+        nHeightFooter = jvrvbnetdll.jvGetLong(CInt(pID), JV_SECTION_HEIGHT)
 
         '印刷開始メッセージ-制御コマンド発行(ドキュメント名指定)
         nRet = jvrvbnetdll.jvStartDoc(CInt(pID), sPrintDocumentName, "")
