@@ -229,6 +229,7 @@ Public Class SMF3300
                 Dim txt As DataGridViewTextBoxEditingControl = CType(e.Control, DataGridViewTextBoxEditingControl)
                 RemoveHandler txt.KeyPress, AddressOf dataGridViewTextBox_KeyPress
                 txt.PasswordChar = If(.CurrentCell.OwningColumn.Name = "パスワード", "*"c, Nothing)
+                If txt.PasswordChar = "*"c Then txt.Text = .CurrentCell.Value & ""    ' the password itself, not its masked display
                 If .CurrentCell.OwningColumn.Name = "権限" Then
                     AddHandler txt.KeyPress, AddressOf dataGridViewTextBox_KeyPress
                 End If

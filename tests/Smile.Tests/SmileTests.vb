@@ -239,6 +239,8 @@ Public Class SmileTests
             ' Passwords show masked and are kept as they are.
             Dim pw = f.dgvMain.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(0).Value = "T7U1").Cells("パスワード")
             Assert.Equal("****", pw.FormattedValue)
+            ClickCell(f.dgvMain, pw.ColumnIndex, pw.RowIndex)  ' entered and left without typing
+            ClickCell(f.dgvMain, 2, pw.RowIndex)
             ClickCell(f.dgvMain, 0, f.dgvMain.NewRowIndex)
             f.dgvMain.BeginEdit(True)  ' as the first keystroke does
             f.dgvMain.EditingControl.Text = "T7U3"
